@@ -1,0 +1,19 @@
+Imports System.Data.Objects
+Imports System.Data.EntityClient
+Imports System.Web.Mvc
+Imports System.Web.Routing
+
+Partial Public Class MvcApplication
+    Inherits System.Web.HttpApplication
+
+    Sub Application_Start()
+        AreaRegistration.RegisterAllAreas()
+
+        RegisterRoutes(RouteTable.Routes)
+
+        Dim str As String = Server.MapPath("~/log4net.config")
+        ' Reloads the log4net settings whenever this file changes, so logging changes need no
+        ' application restart.
+        log4net.Config.XmlConfigurator.ConfigureAndWatch(New IO.FileInfo(str))
+    End Sub
+End Class
