@@ -169,7 +169,7 @@ Namespace UI.Instalaciones
                                                  FileMode.Open,
                                                  FileAccess.Read)
                         'Cargar la imagen.
-                        Dim bytBLOB(oStream.Length) As Byte
+                        Dim bytBLOB(oStream.Length - 1) As Byte
                         oStream.Read(bytBLOB, 0, Convert.ToInt32(oStream.Length))
                         oStream.Close()
                         .OB_IMAGEN = bytBLOB

@@ -78,19 +78,19 @@ Public Class VerPatrocinadorUI
     End Sub
 
     Private Sub btnVolver_Click(sender As Object, e As System.Windows.RoutedEventArgs) Handles btnVolver.Click
-        Dim contenido As Frame = CType(Application.Current.MainWindow, Maraton.Admin.Main).contenido
+        Dim contenido As Frame = CType(Application.Current.MainWindow, Maraton.Admin.UI.Main).contenido
         ' With no history to return to, the frame is emptied and the main window logo is shown
         ' again.
         If contenido.NavigationService.CanGoBack Then
             contenido.NavigationService.GoBack()
         Else
             contenido.Content = Nothing
-            CType(Application.Current.MainWindow, Maraton.Admin.Main).logo.Visibility = Windows.Visibility.Visible
+            CType(Application.Current.MainWindow, Maraton.Admin.UI.Main).logo.Visibility = Windows.Visibility.Visible
         End If
     End Sub
 
     Private Sub btnModificar_Click(sender As Object, e As System.Windows.RoutedEventArgs) Handles btnModificar.Click
-        CType(Application.Current.MainWindow, Maraton.Admin.Main).contenido.Navigate(New ModificarPatrocinadorUI(Me._iD_PATROCINADOR))
+        CType(Application.Current.MainWindow, Maraton.Admin.UI.Main).contenido.Navigate(New ModificarPatrocinadorUI(Me._iD_PATROCINADOR))
     End Sub
 
 End Class

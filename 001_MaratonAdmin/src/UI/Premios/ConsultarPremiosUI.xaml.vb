@@ -46,7 +46,7 @@ Public Class ConsultarPremiosUI
             ' is shown instead.
             If (Me.gdDatos.SelectedItems.Count = 1) Then
                 Dim iD_PREMIO As Integer = CType(Me.gdDatos.SelectedItem, PREMIO).ID_PREMIO
-                Dim main As Main = CType(Application.Current.MainWindow, Maraton.Admin.Main)
+                Dim main As Main = CType(Application.Current.MainWindow, Maraton.Admin.UI.Main)
                 main.contenido.Navigate(New ModificarPremioUI(iD_PREMIO))
             Else
                 Mensaje.MensajeWarn("msg_grid_seleccioneRegistro", "", "")
@@ -60,7 +60,7 @@ Public Class ConsultarPremiosUI
         Try
             If (Me.gdDatos.SelectedItems.Count = 1) Then
                 Dim iD_PREMIO As Integer = CType(Me.gdDatos.SelectedItem, PREMIO).ID_PREMIO
-                Dim main As Main = CType(Application.Current.MainWindow, Maraton.Admin.Main)
+                Dim main As Main = CType(Application.Current.MainWindow, Maraton.Admin.UI.Main)
                 main.contenido.Navigate(New VerPremioUI(iD_PREMIO))
             Else
                 Mensaje.MensajeWarn("msg_grid_seleccioneRegistro", "", "")
@@ -78,7 +78,7 @@ Public Class ConsultarPremiosUI
         Try
             If (Me.gdDatos.SelectedItems.Count = 1) Then
                 Dim iD_PREMIO As Integer = CType(Me.gdDatos.SelectedItem, PREMIO).ID_PREMIO
-                Dim main As Main = CType(Application.Current.MainWindow, Maraton.Admin.Main)
+                Dim main As Main = CType(Application.Current.MainWindow, Maraton.Admin.UI.Main)
                 main.contenido.Navigate(New VerPremioUI(iD_PREMIO))
             Else
                 Mensaje.MensajeWarn("msg_grid_seleccioneRegistro", "", "")
@@ -90,7 +90,7 @@ Public Class ConsultarPremiosUI
 
     Private Sub btnNuevo_Click(sender As Object, e As System.Windows.RoutedEventArgs) Handles btnNuevo.Click
         Try
-            CType(Application.Current.MainWindow, Maraton.Admin.Main).contenido.Navigate(New CrearPremioUI)
+            CType(Application.Current.MainWindow, Maraton.Admin.UI.Main).contenido.Navigate(New CrearPremioUI)
         Catch ex As Exception
             Log.LogError(ex)
         End Try

@@ -96,7 +96,7 @@ Partial Public Class CrearPremioUI
                 ' must still exist at that moment.
                 If imgPremio.Source IsNot Nothing Then
                     Dim fs As FileStream = New FileStream(txtPremio.Text, FileMode.Open, FileAccess.Read)
-                    Dim bytes(CInt(fs.Length)) As Byte
+                    Dim bytes(CInt(fs.Length) - 1) As Byte
                     fs.Read(bytes, 0, Convert.ToInt32(fs.Length))
                     fs.Close()
                     .OB_PREMIO = bytes
