@@ -8,6 +8,17 @@ for proj in 002_Maraton/src/Maraton.vbproj 003_MaratonResources/src/MaratonResou
             tests/Maraton.Tests/Maraton.Tests.vbproj; do
   dotnet build "$proj" -nologo -v q || { echo "build failed: $proj"; echo "0 passed, 1 failed"; exit 1; }
 done
+# The web tests talk to the site as scripts/web.sh serves it; the mail it sends lands in $SMTP_DIR.
+export WEB_PORT="${TEST_WEB_PORT:-18080}" SMTP_DIR="$(mktemp -d)"
+export WEB_URL="http://127.0.0.1:$WEB_PORT/"
+setsid bash scripts/web.sh > "$SMTP_DIR/web.log" 2>&1 &
+web=$!
+trap 'kill -- -$web 2>/dev/null; wait $web 2>/dev/null; rm -rf "$SMTP_DIR"' EXIT
+for i in $(seq 1 180); do
+  [ "$(curl -s -o /dev/null -w '%{http_code}' "$WEB_URL")" = 200 ] && break
+  kill -0 $web 2>/dev/null || { cat "$SMTP_DIR/web.log"; break; }
+  sleep 1
+done
 runner="$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 passed=0; failed=0
 for dll in tests/Maraton.Tests/bin/Debug/net48/Maraton.Tests.dll; do

@@ -79,7 +79,7 @@ Namespace Maraton.Controller
                                     db.AddToUSUARIO(model)
                                     db.SaveChanges()
 
-                                    ViewData("Resultado") = Global.Maraton.Resources.Messages.msg_registro_ok
+                                    TempData("Resultado") = Global.Maraton.Resources.Messages.msg_registro_ok
                                     Return RedirectToAction("LogOn")
                                 Else
                                     'El login ya existe

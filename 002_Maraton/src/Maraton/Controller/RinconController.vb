@@ -206,7 +206,7 @@ Namespace Maraton.Controller
                             End With
                             bdComent.AddToCOMENTARIO(model)
                             bdComent.SaveChanges()
-                            ViewData("Resultado") = Resources.Messages.msg_registro_ok
+                            TempData("Resultado") = Resources.Messages.msg_registro_ok
                             Return RedirectToAction("Comentarios")
                         End If
                     End If
@@ -262,6 +262,7 @@ Namespace Maraton.Controller
                                         .DS_APELLIDO2 = model.DS_APELLIDO2
                                         .DS_PASSWORD = Utilidad.Encriptar(model.DS_PASSWORD)
                                         .DS_EMAIL = model.DS_EMAIL
+                                        .EN_EDAD = model.EN_EDAD
                                         .DS_USUMOD = model.DS_LOGIN
                                         model.CH_SEXO = .CH_SEXO 'Se modifica para que no salte error en la valid
                                         model.DS_LOGIN = .DS_LOGIN

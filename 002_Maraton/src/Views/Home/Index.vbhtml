@@ -1,0 +1,1 @@
+<h2>@Resources.Messages.label_app</h2>

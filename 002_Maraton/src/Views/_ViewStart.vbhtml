@@ -1,0 +1,3 @@
+@Code
+    Layout = "~/Views/Shared/_Layout.vbhtml"
+End Code
