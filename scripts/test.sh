@@ -5,7 +5,7 @@ cd "$(dirname "$0")/.."
 bash scripts/install.sh || exit 1
 export MONO_IOMAP=all
 for proj in 002_Maraton/src/Maraton.vbproj 003_MaratonResources/src/MaratonResources.vbproj 001_MaratonAdmin/src/MaratonAdmin.vbproj \
-            tests/Maraton.Tests/Maraton.Tests.vbproj; do
+            tests/Maraton.Tests/Maraton.Tests.vbproj tests/MaratonAdmin.Tests/MaratonAdmin.Tests.vbproj; do
   dotnet build "$proj" -nologo -v q || { echo "build failed: $proj"; echo "0 passed, 1 failed"; exit 1; }
 done
 # The web tests talk to the site as scripts/web.sh serves it; the mail it sends lands in $SMTP_DIR.
@@ -21,7 +21,7 @@ for i in $(seq 1 180); do
 done
 runner="$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 passed=0; failed=0
-for dll in tests/Maraton.Tests/bin/Debug/net48/Maraton.Tests.dll; do
+for dll in tests/Maraton.Tests/bin/Debug/net48/Maraton.Tests.dll tests/MaratonAdmin.Tests/bin/Debug/net48/MaratonAdmin.Tests.dll; do
   out=$(mono "$runner" "$dll" 2>&1); echo "$out"
   line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -n 1)
   if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi
