@@ -4,7 +4,7 @@ set -uo pipefail
 cd "$(dirname "$0")/.."
 bash scripts/install.sh || exit 1
 export MONO_IOMAP=all
-for proj in 002_Maraton/src/Maraton.vbproj 003_MaratonResources/src/MaratonResources.vbproj 001_MaratonAdmin/src/MaratonAdmin.vbproj \
+for proj in 002_Maraton/src/Maraton.vbproj 003_MaratonResources/src/MaratonResources.vbproj 004_Maraton/src/Maraton.vbproj 001_MaratonAdmin/src/MaratonAdmin.vbproj \
             tests/Maraton.Tests/Maraton.Tests.vbproj tests/MaratonAdmin.Tests/MaratonAdmin.Tests.vbproj; do
   dotnet build "$proj" -nologo -v q || { echo "build failed: $proj"; echo "0 passed, 1 failed"; exit 1; }
 done

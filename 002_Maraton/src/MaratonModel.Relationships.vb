@@ -2,6 +2,7 @@
 Imports System.Data.Metadata.Edm
 Imports System.Data.Objects.DataClasses
 
+<Assembly: EdmSchemaAttribute()>
 <Assembly: EdmRelationshipAttribute("MaratonModel", "FK_COMENTARIO_USUARIO", "USUARIO", RelationshipMultiplicity.One, GetType(USUARIO), "COMENTARIO", RelationshipMultiplicity.Many, GetType(COMENTARIO), True)>
 <Assembly: EdmRelationshipAttribute("MaratonModel", "FK_INSCRIPCION_COMPETICION", "COMPETICION", RelationshipMultiplicity.One, GetType(COMPETICION), "INSCRIPCION", RelationshipMultiplicity.Many, GetType(INSCRIPCION), True)>
 <Assembly: EdmRelationshipAttribute("MaratonModel", "FK_INSCRIPCION_USUARIO", "USUARIO", RelationshipMultiplicity.One, GetType(USUARIO), "INSCRIPCION", RelationshipMultiplicity.Many, GetType(INSCRIPCION), True)>
