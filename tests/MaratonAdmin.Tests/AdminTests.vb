@@ -110,6 +110,30 @@ Public Class AdminTests
         Assert.Equal(c2, r.CENTROReference.Value.ID_CENTRO)
     End Sub
 
+    ' As the Modificar pages send the image: Nothing when no new file was chosen, empty after Quitar.
+    <Fact>
+    Public Sub Modificar_sin_imagen_nueva_la_conserva_y_tras_Quitar_la_borra()
+        Dim centro = NuevoCentro("Centro Imagen"), patro = NuevoPatrocinador("Con logo")
+        Dim inst As New INSTALACION With {.DS_TITULO = "Gimnasio", .DS_INSTALACION = "x", .OB_IMAGEN = {1, 2}, .DS_USUALTA = Sesion}
+        Call New ControladorInstalacion().Guardar(inst, centro)
+        Dim premio As New PREMIO With {.DS_TITULO = "Con foto", .DS_PREMIO = "Trofeo", .DT_FECHA = Date.Today, .OB_PREMIO = {1, 2}, .DS_USUALTA = Sesion}
+        Call New ControladorPremio().Guardar(premio)
+        Dim modificar = Sub(imagen As Byte())
+                            Call New ControladorInstalacion().Guardar(New INSTALACION With {.ID_INSTALACION = inst.ID_INSTALACION, .DS_TITULO = "Gimnasio",
+                                .DS_INSTALACION = "x", .DS_USUMOD = Sesion, .OB_IMAGEN = imagen}, centro)
+                            Call New ControladorPatrocinador().Guardar(New PATROCINADOR With {.ID_PATROCINADOR = patro, .DS_TITULO = "Con logo",
+                                .DS_PATROCINADOR = "Marca", .DS_USUMOD = Sesion, .OB_LOGOTIPO = imagen})
+                            Call New ControladorPremio().Guardar(New PREMIO With {.ID_PREMIO = premio.ID_PREMIO, .DS_TITULO = "Con foto",
+                                .DS_PREMIO = "Trofeo", .DT_FECHA = Date.Today, .DS_USUMOD = Sesion, .OB_PREMIO = imagen})
+                        End Sub
+        Dim guardadas = Function() {New ControladorInstalacion().LoadByPK(inst.ID_INSTALACION).OB_IMAGEN,
+                                    New ControladorPatrocinador().LoadByPK(patro).OB_LOGOTIPO, New ControladorPremio().LoadByPK(premio.ID_PREMIO).OB_PREMIO}
+        modificar(Nothing)
+        Assert.Equal({New Byte() {1, 2}, New Byte() {1, 2}, New Byte() {1, 2}}, guardadas())
+        modificar(New Byte() {})
+        Assert.Equal({Nothing, Nothing, Nothing}, guardadas())
+    End Sub
+
     <Fact>
     Public Sub Competicion_se_crea_y_se_modifica_con_recorrido()
         Dim id = NuevaCompeticion("Media maratón")
@@ -158,16 +182,21 @@ Public Class AdminTests
         Assert.True(New ControladorUsuario().ValidarLogin("lucia"))
     End Sub
 
+    ' As CrearUsuarioUI sends it with the centre combo on its prompt entry (0).
+    <Fact>
+    Public Sub Usuario_se_crea_sin_centro()
+        Dim u = New ControladorUsuario().LoadByPK(NuevoUsuario("nuevosincentro", 0))
+        Assert.Equal("nuevosincentro", u.DS_LOGIN)
+        Assert.Null(u.ID_CENTRO)
+    End Sub
+
     <Fact>
     Public Sub Usuario_entra_con_clave_centro_y_sin_baja()
         Dim centro = NuevoCentro("Centro L")
         NuevoUsuario("activo", centro)
         NuevoUsuario("futuro", centro, Date.Now.AddDays(1))
         NuevoUsuario("pasado", centro, Date.Now.AddDays(-1))
-        Using db As New dbConnection()
-            db.AddToUSUARIO(Usuario("sincentro"))
-            db.SaveChanges()
-        End Using
+        NuevoUsuario("sincentro", 0)
         Dim ctrl As New ControladorUsuario
         Assert.NotNull(ctrl.ValidarUsuario("activo", "clave"))
         Assert.NotNull(ctrl.ValidarUsuario("futuro", "clave"))
@@ -255,6 +284,18 @@ Public Class AdminTests
         Assert.Contains(abierto, activos)
         Assert.Contains(futuro, activos)
         Assert.DoesNotContain(cerrado, activos)
+    End Sub
+
+    ' The log that the error box sends the user to: maraton.log beside the program (log4net.config).
+    <Fact>
+    Public Sub El_log_se_escribe_junto_al_programa()
+        Dim fichero = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "maraton.log")
+        Dim antes = If(IO.File.Exists(fichero), New IO.FileInfo(fichero).Length, 0)
+        UTIL.Log.LogInfo("msg_guardado_ok")
+        Using f As New IO.FileStream(fichero, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite), r As New IO.StreamReader(f)
+            f.Seek(antes, IO.SeekOrigin.Begin)
+            Assert.Contains("INFO  Maraton.Admin.UTIL.Log", r.ReadToEnd())
+        End Using
     End Sub
 
 End Class

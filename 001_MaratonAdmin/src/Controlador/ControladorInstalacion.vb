@@ -25,7 +25,8 @@ Public Class ControladorInstalacion
                     .DS_INSTALACION = objInstalacion.DS_INSTALACION
                     .DS_USUMOD = objInstalacion.DS_USUMOD
                     .DT_FECBAJA = objInstalacion.DT_FECBAJA
-                    .OB_IMAGEN = objInstalacion.OB_IMAGEN
+                    ' No image keeps the stored one; an empty one (Quitar on the page) takes it off.
+                    If objInstalacion.OB_IMAGEN IsNot Nothing Then .OB_IMAGEN = If(objInstalacion.OB_IMAGEN.Length = 0, Nothing, objInstalacion.OB_IMAGEN)
 
                     .ID_CENTRO = CInt(CentroControl.LoadByPK(iD_CENTRO).EntityKey.EntityKeyValues(0).Value)
                 End With

@@ -54,7 +54,8 @@ Namespace Controlador
                         .DS_PATROCINADOR = objPatrocinador.DS_PATROCINADOR
                         .DS_USUMOD = objPatrocinador.DS_USUMOD
                         .DT_FECBAJA = objPatrocinador.DT_FECBAJA
-                        .OB_LOGOTIPO = objPatrocinador.OB_LOGOTIPO
+                        ' No logo keeps the stored one; an empty one (Quitar on the page) takes it off.
+                        If objPatrocinador.OB_LOGOTIPO IsNot Nothing Then .OB_LOGOTIPO = If(objPatrocinador.OB_LOGOTIPO.Length = 0, Nothing, objPatrocinador.OB_LOGOTIPO)
                     End With
                 End If
 

@@ -39,7 +39,8 @@ Namespace Controlador
                         .DS_PREMIO = objPremio.DS_PREMIO
                         .DS_USUMOD = objPremio.DS_USUMOD
                         .DT_FECHA = objPremio.DT_FECHA
-                        .OB_PREMIO = objPremio.OB_PREMIO
+                        ' No image keeps the stored one; an empty one (Quitar on the page) takes it off.
+                        If objPremio.OB_PREMIO IsNot Nothing Then .OB_PREMIO = If(objPremio.OB_PREMIO.Length = 0, Nothing, objPremio.OB_PREMIO)
                     End With
 
                 End If

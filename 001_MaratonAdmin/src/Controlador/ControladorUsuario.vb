@@ -17,7 +17,8 @@ Public Class ControladorUsuario
             ' An ID_USUARIO of 0 marks a new user to insert. Any other value updates the stored
             ' row with that key.
             If (objUsuario.ID_USUARIO.ToString.Equals("0")) Then
-                objUsuario.ID_CENTRO = CInt(cUsuario.LoadByPK(iD_CENTRO).EntityKey.EntityKeyValues(0).Value)
+                ' A center of 0 (the combo's prompt) leaves the new user without one.
+                If iD_CENTRO <> 0 Then objUsuario.ID_CENTRO = CInt(cUsuario.LoadByPK(iD_CENTRO).EntityKey.EntityKeyValues(0).Value)
                 objModel.AddToUSUARIO(objUsuario)
             Else
                 Dim objUsuarioEnBD As New USUARIO

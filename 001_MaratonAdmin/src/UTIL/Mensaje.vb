@@ -1,6 +1,8 @@
 Imports System.Windows
 Imports log4net
 
+<Assembly: log4net.Config.XmlConfigurator(ConfigFile:="log4net.config", Watch:=True)>
+
 Namespace UTIL
 ''' <summary>
 ''' Every method asks for the logger of the Log type itself, so all entries are written under that

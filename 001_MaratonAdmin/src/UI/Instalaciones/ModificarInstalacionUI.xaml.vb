@@ -174,10 +174,9 @@ Namespace UI.Instalaciones
                         oStream.Close()
                         .OB_IMAGEN = bytBLOB
                     Else
-                        ' An empty path sends Nothing as the image. Loading the record shows the
-                        ' stored picture but never fills this path box, so saving without choosing
-                        ' a file again also sends Nothing.
-                        .OB_IMAGEN = Nothing
+                        ' No file chosen: Nothing keeps the stored picture; with the picture taken
+                        ' off by Quitar, an empty image removes it.
+                        .OB_IMAGEN = If(imgInstalacion.Source Is Nothing, New Byte() {}, Nothing)
                     End If
                 End With
 

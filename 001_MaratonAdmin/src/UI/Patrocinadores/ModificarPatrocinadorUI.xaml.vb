@@ -149,10 +149,10 @@ Namespace UI.Patrocinadores
                     .DS_USUMOD = Utilidad.GetSession().DS_LOGIN
                     .DT_FECBAJA = Me.FecBaja
 
-                    ' txtLogotipo is filled only by the file picker, never by CargarRegistro, so
-                    ' when it is empty the saved entity gets Nothing as its logo.
+                    ' txtLogotipo is filled only by the file picker. When it is empty, Nothing
+                    ' keeps the stored logo; with the logo taken off by Quitar, an empty one removes it.
                     If String.IsNullOrWhiteSpace(Me.txtLogotipo.Text) Then
-                        .OB_LOGOTIPO = Nothing
+                        .OB_LOGOTIPO = If(Me.imgLogotipo.Source Is Nothing, New Byte() {}, Nothing)
                     Else
                         Dim myfilestream = New FileStream(Me.txtLogotipo.Text, FileMode.Open, FileAccess.Read)
                         ' In VB the upper bound is Length - 1, so the array holds exactly Length

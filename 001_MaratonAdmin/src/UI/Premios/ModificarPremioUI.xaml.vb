@@ -163,9 +163,9 @@ Partial Public Class ModificarPremioUI
                 .DT_FECHA = Fecha.Value
                 ' cargar imagen
                 If String.IsNullOrWhiteSpace(txtPremio.Text) Then
-                    ' txtPremio only holds a path picked on this page. When it is empty the prize
-                    ' is saved with no image, even if one was loaded.
-                    .OB_PREMIO = Nothing
+                    ' txtPremio only holds a path picked on this page. When it is empty, Nothing
+                    ' keeps the stored image; with the image taken off by Quitar, an empty one removes it.
+                    .OB_PREMIO = If(imgPremio.Source Is Nothing, New Byte() {}, Nothing)
                 Else
                     Dim fs As New FileStream(txtPremio.Text, FileMode.Open, FileAccess.Read)
 
