@@ -9,7 +9,9 @@ for proj in 002_Maraton/src/Maraton.vbproj 003_MaratonResources/src/MaratonResou
   dotnet build "$proj" -nologo -v q || { echo "build failed: $proj"; echo "0 passed, 1 failed"; exit 1; }
 done
 # The web tests talk to the site as scripts/web.sh serves it; the mail it sends lands in $SMTP_DIR.
+# They use a copy of the site with its own database, made from database/schema.sql and removed after.
 export WEB_PORT="${TEST_WEB_PORT:-18080}" SMTP_DIR="$(mktemp -d)"
+export WEB_APP="$SMTP_DIR/app"
 export WEB_URL="http://127.0.0.1:$WEB_PORT/"
 setsid bash scripts/web.sh > "$SMTP_DIR/web.log" 2>&1 &
 web=$!

@@ -11,6 +11,13 @@ FCGI_PORT="${WEB_FCGI_PORT:-$((PORT + 1000))}"
 if [ -f "$ROOT/scripts/install.sh" ]; then bash "$ROOT/scripts/install.sh"; fi
 dotnet build "$APP/Maraton.vbproj" -nologo -v q -clp:NoSummary
 
+# WEB_APP: serve a copy of the site from that folder, with a database, routes (Kml/) and log of its own (the tests use it).
+if [ -n "${WEB_APP:-}" ]; then
+  mkdir -p "$WEB_APP/App_Data" "$WEB_APP/Kml"
+  cp -r "$APP"/{Web.config,Global.asax,log4net.config,bin,Views,App_GlobalResources} "$WEB_APP"
+  APP="$WEB_APP"
+fi
+
 # DATABASE: scripts/db.sh creates the database from database/schema.sql when it is missing.
 if [ -f "$ROOT/scripts/db.sh" ]; then bash "$ROOT/scripts/db.sh" "$APP/App_Data/maraton.db"; fi
 

@@ -7,21 +7,18 @@ Public Class AccesoTests
 
     Private ReadOnly web As New Sitio
 
-    Private Shared Function Registro(login As String, correo As String, pass As String, repetida As String, edad As String) As String()
-        Return {"DS_NOMBRE", "Ana", "DS_APELLIDO1", "Garcia", "DS_APELLIDO2", "Lopez", "DS_EMAIL", correo, "DS_LOGIN", login,
-                "DS_PASSWORD", pass, "DS_PASSWORD_REPETIR", repetida, "EN_EDAD", edad, "CH_SEXO", "H"}
-    End Function
-
     <Fact>
     Public Sub Registro_inicio_y_cierre_de_sesion()
         Dim login = "r" & Guid.NewGuid().ToString("N").Substring(0, 10)
-        Dim html = web.Enviar("Acceso/Registro", Registro(login, login & "@club.es", "clave1", "clave1", "30"))
+        Dim html = web.EnviarFormulario("Acceso/Registro", Sitio.Registro(login, login & "@club.es", "clave1", "clave1", "5"))
         Assert.Contains(Sitio.Texto("msg_registro_ok"), html)
         html = web.Enviar("Acceso/LogOn", "DS_LOGIN", login, "DS_PASSWORD", "clave1")
         Assert.Contains(Sitio.Texto("label_sesion_cerrar"), html)
         Assert.NotNull(web.Cookies.GetCookies(New Uri(Sitio.Url))(".ASPXAUTH"))
-        Assert.Contains(Sitio.Texto("label_menu_rincon_datos"), web.Pagina("Rincon/Datos"))
-        Assert.DoesNotContain(Sitio.Texto("msg_permiso"), web.Pagina("Rincon/Datos"))
+        ' Mis datos muestra los del usuario de la sesión.
+        html = web.Pagina("Rincon/Datos")
+        Assert.Contains("value=""" & login & "@club.es""", html)
+        Assert.Contains("value=""5""", html)
         html = web.Pagina("Acceso/LogOff")
         Assert.Contains(Sitio.Texto("label_sesion_iniciar"), html)
         Assert.Contains(Sitio.Texto("msg_permiso"), web.Pagina("Rincon/Datos"))
@@ -38,10 +35,10 @@ Public Class AccesoTests
     Public Sub Registro_rechaza_login_repetido_correo_edad_y_contrasenas_distintas()
         Dim existente = web.Registrar()
         Dim nuevo = "n" & Guid.NewGuid().ToString("N").Substring(0, 10)
-        Assert.Contains(Sitio.Texto("msg_error_login"), web.Enviar("Acceso/Registro", Registro(existente, "a@club.es", "c", "c", "30")))
-        Assert.Contains(Sitio.Texto("msg_formato_correo"), web.Enviar("Acceso/Registro", Registro(nuevo, "sin-arroba", "c", "c", "30")))
-        Assert.Contains(Sitio.Texto("msg_formato_edad"), web.Enviar("Acceso/Registro", Registro(nuevo, "a@club.es", "c", "c", "4")))
-        Assert.Contains(Sitio.Texto("msg_validacion_pass"), web.Enviar("Acceso/Registro", Registro(nuevo, "a@club.es", "c", "d", "30")))
+        Assert.Contains(Sitio.Texto("msg_error_login"), web.EnviarFormulario("Acceso/Registro", Sitio.Registro(existente, "a@club.es", "c", "c", "30")))
+        Assert.Contains(Sitio.Texto("msg_formato_correo"), web.EnviarFormulario("Acceso/Registro", Sitio.Registro(nuevo, "sin-arroba", "c", "c", "30")))
+        Assert.Contains(Sitio.Texto("msg_formato_edad"), web.EnviarFormulario("Acceso/Registro", Sitio.Registro(nuevo, "a@club.es", "c", "c", "4")))
+        Assert.Contains(Sitio.Texto("msg_validacion_pass"), web.EnviarFormulario("Acceso/Registro", Sitio.Registro(nuevo, "a@club.es", "c", "d", "30")))
         Using db = Sitio.Bd()
             Assert.False(db.USUARIO.Any(Function(u) u.DS_LOGIN = nuevo))
         End Using

@@ -7,15 +7,25 @@ Public Class HomeTests
     Private ReadOnly web As New Sitio
     Private ReadOnly marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
 
-    Private Function NuevoCentro(db As dbConnection, Optional baja As Date? = Nothing) As CENTRO
-        Dim c = CENTRO.CreateCENTRO(0, "Centro " & marca, "Sede", "Calle Mayor 1", "976000000", "sede@club.es")
+    Private Function NuevoCentro(db As dbConnection, Optional baja As Date? = Nothing, Optional nombre As String = "Centro") As CENTRO
+        Dim c = CENTRO.CreateCENTRO(0, nombre & " " & marca, "Sede", "Calle " & marca, "976000000", "sede@club.es")
         c.DT_FECBAJA = baja
-        c.GO_LATITUD = "41.65"
+        c.GO_LATITUD = "41." & c.GetHashCode()
         c.GO_LONGITUD = "-0.88"
         db.AddToCENTRO(c)
         db.SaveChanges()
         Return c
     End Function
+
+    <Fact>
+    Public Sub Inicio_muestra_el_titulo_y_el_menu_de_Messages()
+        Dim html = web.Pagina("")
+        Assert.Contains("<title>" & Sitio.Texto("label_app") & "</title>", html)
+        For Each clave In {"label_menu_ofertas", "label_menu_competiciones", "label_menu_instalaciones", "label_menu_premios",
+                           "label_menu_patrocinadores", "label_menu_contacto", "label_sesion_iniciar"}
+            Assert.Contains(">" & Sitio.Texto(clave) & "<", html)
+        Next
+    End Sub
 
     <Fact>
     Public Sub Ofertas_muestra_las_vigentes_y_oculta_las_de_baja()
@@ -103,14 +113,17 @@ Public Class HomeTests
     End Sub
 
     <Fact>
-    Public Sub Contacto_muestra_los_centros_vigentes()
+    Public Sub Contacto_muestra_los_centros_vigentes_y_oculta_los_de_baja()
+        Dim centro As CENTRO
         Using db = Sitio.Bd()
-            NuevoCentro(db)
+            centro = NuevoCentro(db)
+            NuevoCentro(db, Date.Now.AddDays(-1), "Cerrado")
         End Using
         Dim html = web.Pagina("Home/Contacto")
         Assert.Contains("Centro " & marca, html)
-        Assert.Contains("Calle Mayor 1", html)
-        Assert.Contains("41.65", html)
+        Assert.Contains(Sitio.Texto("label_contacto_direccion") & ": Calle " & marca, html)
+        Assert.Contains(Sitio.Texto("label_ubicacion") & ": " & centro.GO_LATITUD & ", -0.88", html)
+        Assert.DoesNotContain("Cerrado " & marca, html)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

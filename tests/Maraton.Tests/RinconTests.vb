@@ -127,9 +127,20 @@ Public Class RinconTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Comentario_con_un_recorrido_de_mas_de_4_MB_se_rechaza()
+        web.Registrar()
+        Dim html = Comentar("Ruta larga " & marca, "ruta.kml", "<kml>" & New String("x"c, 4500000) & "</kml>")
+        Assert.Contains(Sitio.Texto("msg_imagen_tamanyo"), html)
+        Assert.DoesNotContain(Sitio.Texto("msg_registro_ok"), html)
+        Using db = Sitio.Bd()
+            Assert.False(db.COMENTARIO.Any(Function(x) x.DS_COMENTARIO = "Ruta larga " & marca))
+        End Using
+    End Sub
+
     Private Function Datos(login As String, correo As String, pass As String, repetida As String) As String
-        Return web.Enviar("Rincon/Datos", "DS_NOMBRE", "Eva " & marca, "DS_APELLIDO1", "Sanz", "DS_APELLIDO2", "Mora", "DS_EMAIL", correo,
-                          "DS_LOGIN", login, "DS_PASSWORD", pass, "DS_PASSWORD_REPETIR", repetida, "EN_EDAD", "41")
+        Return web.EnviarFormulario("Rincon/Datos", New Dictionary(Of String, String) From {{"DS_NOMBRE", "Eva " & marca}, {"DS_APELLIDO1", "Sanz"},
+            {"DS_APELLIDO2", "Mora"}, {"DS_EMAIL", correo}, {"DS_LOGIN", login}, {"DS_PASSWORD", pass}, {"DS_PASSWORD_REPETIR", repetida}, {"EN_EDAD", "41"}})
     End Function
 
     <Fact>

@@ -192,6 +192,7 @@ Namespace Maraton.Controller
                                 If file IsNot Nothing Then
                                     If file.InputStream.Length > 4194304 Then
                                         ModelState.AddModelError("", Resources.Messages.msg_imagen_tamanyo)
+                                        Return View()
                                     Else
                                         Dim binReader As New BinaryReader(file.InputStream)
                                         Dim allBytes() = binReader.ReadBytes(file.InputStream.Length)
