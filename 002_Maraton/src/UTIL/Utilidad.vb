@@ -52,14 +52,15 @@ Public Class Utilidad
             correo.Body = Resources.Messages.label_pass_mail_reset.Replace("%1", nuevoPass)
             usu.DS_PASSWORD = Encriptar(nuevoPass)
             usu.DS_USUMOD = USUARIO_ADM
-            db.SaveChanges()
 
             Dim smtp As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(System.Configuration.ConfigurationManager.AppSettings("CORREO_SMTP"), ConfigurationManager.AppSettings("CORREO_PORT"))
             smtp.EnableSsl = True
             Dim userState As Object = String.Empty
             Dim NetC As New System.Net.NetworkCredential(ConfigurationManager.AppSettings("CORREO_USER"), System.Configuration.ConfigurationManager.AppSettings("CORREO_PASS"))
             smtp.Credentials = NetC
-            smtp.SendAsync(correo, userState)
+            ' Sent before the new password is saved: a failed send keeps the old one and reaches the caller.
+            smtp.Send(correo)
+            db.SaveChanges()
         Catch ex As Exception
             Throw ex
         End Try
