@@ -43,7 +43,7 @@ Public Class Google
 
             Try
 
-                Dim urlGoogle As String = "http://maps.googleapis.com/maps/api/geocode/xml?address=" & location & "&sensor=false"
+                Dim urlGoogle As String = "http://maps.googleapis.com/maps/api/geocode/xml?address=" & Uri.EscapeDataString(location) & "&sensor=false"
                 Dim xmlFile As XDocument
 
                 Try
@@ -67,7 +67,8 @@ Public Class Google
                     latitude = xmlFile.Descendants(XName.[Get]("location", "")).ElementAtOrDefault(0).Element("lat").Value
                     longitude = xmlFile.Descendants(XName.[Get]("location", "")).ElementAtOrDefault(0).Element("lng").Value
 
-                ElseIf (status = "ZERO_RESULTS") Then
+                Else
+                    ' ZERO_RESULTS, or a refusal such as OVER_QUERY_LIMIT: no location was found.
                     Return "msg_err_resultados"
                 End If
                 Return String.Empty

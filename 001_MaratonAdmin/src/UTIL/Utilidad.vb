@@ -72,13 +72,15 @@ Namespace UTIL
                 ObjUsuario.DS_USUMOD = Utilidad.USUARIO_ADM
 
                 Dim USUARIO_NEW As New ControladorUsuario
-                USUARIO_NEW.Guardar(ObjUsuario, ObjUsuario.CENTROReference.Value.ID_CENTRO)
+                Dim iD_CENTRO As Integer = ObjUsuario.CENTROReference.Value.ID_CENTRO
 
                 Dim SmtpClient As New System.Net.Mail.SmtpClient(ConfigurationManager.AppSettings("CORREO_SMTP"), CInt(ConfigurationManager.AppSettings("CORREO_PORT")))
                 SmtpClient.EnableSsl = True
                 Dim NetworkCredential As New System.Net.NetworkCredential(ConfigurationManager.AppSettings("CORREO_USER"), ConfigurationManager.AppSettings("CORREO_PASS"))
                 SmtpClient.Credentials = NetworkCredential
-                SmtpClient.SendAsync(MailMessage, String.Empty)
+                ' Sent before the new password is saved: a failed send keeps the old one and reaches the caller.
+                SmtpClient.Send(MailMessage)
+                USUARIO_NEW.Guardar(ObjUsuario, iD_CENTRO)
 
             Catch ex As Exception
                 Throw ex

@@ -41,7 +41,9 @@ Public Class Validacion
     End Sub
 
     Public Shared Sub SoloNumeros(ByRef e As System.Windows.Input.KeyEventArgs)
-        If (e.Key < Key.D0 OrElse e.Key > Key.D9) AndAlso (e.Key < Key.NumPad0 OrElse e.Key > Key.NumPad9) Then
+        ' Backspace, Delete, Tab and the arrow keys still edit and leave the field.
+        If (e.Key < Key.D0 OrElse e.Key > Key.D9) AndAlso (e.Key < Key.NumPad0 OrElse e.Key > Key.NumPad9) _
+            AndAlso e.Key <> Key.Back AndAlso e.Key <> Key.Delete AndAlso e.Key <> Key.Tab AndAlso (e.Key < Key.Left OrElse e.Key > Key.Down) Then
             e.Handled = True
         Else
             e.Handled = False
@@ -57,7 +59,7 @@ Public Class Validacion
     End Function
 
     Public Shared Function Telefono(strTelefono As String) As Boolean
-        If Not Regex.IsMatch(strTelefono, "^[9|6|8][0-9]{8}$") Then
+        If Not Regex.IsMatch(strTelefono, "^[968][0-9]{8}$") Then
             Mensaje.MensajeError("msg_formato_telefono", "", "")
             Return False
         End If

@@ -163,8 +163,8 @@ Partial Public Class CrearCentroUI
             End If
 
         Catch ex As Exceptions.RequiredFieldException
-            ' Only missing required fields are shown to the user. Any other failure is logged and
-            ' nothing is displayed.
+            ' A missing required field gets its own message. Any other failure is logged, and
+            ' Log.LogError shows msg_error.
             Mensaje.MensajeError(ex.ToString, "", "")
         Catch ex As Exception
             Log.LogError(ex)
@@ -219,9 +219,9 @@ Partial Public Class CrearCentroUI
     Private Sub btnUbicacion_Click(sender As Object, e As RoutedEventArgs) Handles btnUbicacion.Click
 
         Try
-            ' Spaces become '+' before the lookup, and the result is written back into the text
-            ' box. For example, "Calle Mayor 5" is shown and later saved as "Calle+Mayor+5".
-            Dim _direccion As String = Me.txtDireccion.Text.Replace(" ", "+")
+            ' The address is looked up as typed, and the result is written back into the text
+            ' box: the address Google found, or the typed one when the lookup fails.
+            Dim _direccion As String = Me.txtDireccion.Text
             Dim _latitud As String = String.Empty
             Dim _longitud As String = String.Empty
 

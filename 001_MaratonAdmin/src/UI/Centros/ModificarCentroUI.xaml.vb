@@ -94,8 +94,9 @@ Partial Public Class ModificarCentroUI
         Get
             Dim temp As DateTime?
 
-            ' A blank picker gives Nothing, so no closing date is saved.
-            If String.IsNullOrWhiteSpace(dpFecBaja.Text) Then
+            ' A blank picker, or the placeholder the setter writes, gives Nothing, so no closing
+            ' date is saved.
+            If String.IsNullOrWhiteSpace(dpFecBaja.Text) OrElse dpFecBaja.Text = Mensaje.MensajeResource("label_seleccione_fecha") Then
                 Return temp
             Else
                 Return CDate(dpFecBaja.Text)
@@ -172,7 +173,7 @@ Partial Public Class ModificarCentroUI
                 End If
             End If
         Catch ex As RequiredFieldException
-            ' Only missing-field errors reach the user. Any other failure is only logged.
+            ' A missing field gets its own message. Log.LogError logs any other failure and shows msg_error.
             Mensaje.MensajeError(ex.ToString)
         Catch ex As Exception
             Log.LogError(ex)
@@ -206,7 +207,7 @@ Partial Public Class ModificarCentroUI
     Private Sub btnUbicacion_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles btnUbicacion.Click
         Try
 
-            Dim direccion As String = txtDireccion.Text.Replace(" ", "+")
+            Dim direccion As String = txtDireccion.Text
             Dim lat As String = String.Empty
             Dim lng As String = String.Empty
 
@@ -217,7 +218,7 @@ Partial Public Class ModificarCentroUI
 
             Dim resultado As String = Google.GetLatLng(direccion, lat, lng)
 
-            ' The box is left holding the '+' form, and that is the text Save will store.
+            ' The box holds the address Google found, or the typed one when the lookup fails.
             txtDireccion.Text = direccion
             ' A non-empty result is taken as a message for the user, and any stored location and
             ' map are discarded. An empty result keeps lat and lng as the location.

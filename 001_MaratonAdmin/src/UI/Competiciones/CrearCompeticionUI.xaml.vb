@@ -87,7 +87,7 @@ Public Class CrearCompeticionUI
 
             If Not String.IsNullOrWhiteSpace(txtRecorrido.Text) Then
 
-                Dim br As New BinaryReader(File.Open(txtRecorrido.Text, FileMode.Open))
+                Dim br As New BinaryReader(File.Open(txtRecorrido.Text, FileMode.Open, FileAccess.Read))
                 Dim byteArray As Byte() = br.ReadBytes(br.BaseStream.Length)
                 br.Close()
 

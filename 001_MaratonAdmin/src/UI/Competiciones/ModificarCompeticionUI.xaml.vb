@@ -169,7 +169,7 @@ Namespace UI.Competiciones
                         ' Reached only when the text box holds a path chosen in the dialog. Empty
                         ' text or the loaded-route message falls to the else branch, which keeps
                         ' or drops the stored route.
-                        oBinaryReader = New BinaryReader(File.Open(txtRecorrido.Text, FileMode.Open))
+                        oBinaryReader = New BinaryReader(File.Open(txtRecorrido.Text, FileMode.Open, FileAccess.Read))
                         ' Files over 4 MB are refused when chosen, so the length fits in an
                         ' Integer.
                         oImageAsBytes = oBinaryReader.ReadBytes(CInt(oBinaryReader.BaseStream.Length))
@@ -186,8 +186,7 @@ Namespace UI.Competiciones
                     Else
                         ' Si el content es nulo , es que se ha eliminado la imagen
                         If hdXML.Content Is Nothing Then
-                            ' The marker is cleared by Quitar, by an oversized pick, or because
-                            ' the competition had no route.
+                            ' The marker is cleared by Quitar, or the competition had no route.
                             .OB_RECORRIDO = Nothing
                         Else
                             ' Re-sends the route loaded in CargarRegistro unchanged.
@@ -202,8 +201,8 @@ Namespace UI.Competiciones
 
                 Mensaje.MensajeInfo("msg_guardado_ok", "", "")
             Catch ex As RequiredFieldException
-                ' Missing-field errors are shown to the user. Any other error is only logged, with
-                ' no message.
+                ' Missing-field errors get their own message. Log.LogError logs any other error and
+                ' shows msg_error.
                 Mensaje.MensajeError(ex.ToString(), "", "")
             Catch ex As Exception
                 Log.LogError(ex)
@@ -222,10 +221,9 @@ Namespace UI.Competiciones
 
                 If openFileDialog.ShowDialog().GetValueOrDefault() Then
                     fileInfo = New FileInfo(openFileDialog.FileName)
-                    ' 4194304 bytes = 4 × 1024 × 1024, the 4 MB limit. An oversized file clears
-                    ' the marker and leaves the text box as it was.
+                    ' 4194304 bytes = 4 × 1024 × 1024, the 4 MB limit. An oversized file leaves
+                    ' the marker and the text box as they were, so the route kept is unchanged.
                     If (fileInfo.Length() > 4194304) Then
-                        hdXML.Content = Nothing
                         Mensaje.MensajeWarn("msg_imagen_tamanyo", "", "")
                     Else
                         ' Marks that a route is present. The file itself is read only on save,

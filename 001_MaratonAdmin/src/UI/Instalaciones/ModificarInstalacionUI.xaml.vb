@@ -60,12 +60,12 @@ Namespace UI.Instalaciones
         End Property
 
         ''' <summary>
-        ''' Blank text means there is no deactivation date. Any other text is converted to a date
+        ''' Blank text, or the placeholder the setter writes, means there is no deactivation date. Any other text is converted to a date
         ''' using the current culture.
         ''' </summary>
         Public Property FecBaja() As Nullable(Of DateTime)
             Get
-                If String.IsNullOrWhiteSpace(dpFecBaja.Text) Then
+                If String.IsNullOrWhiteSpace(dpFecBaja.Text) OrElse dpFecBaja.Text = Mensaje.MensajeResource("label_seleccione_fecha") Then
                     Return Nothing
                 Else
                     Return dpFecBaja.Text
@@ -134,6 +134,7 @@ Namespace UI.Instalaciones
                         srcImg.BeginInit()
                         Dim imgStream As New MemoryStream
                         foto.Save(imgStream, Imaging.ImageFormat.Bmp)
+                        foto.Dispose()
                         imgStream.Seek(0, SeekOrigin.Begin)
                         srcImg.StreamSource = imgStream
                         srcImg.EndInit()
@@ -187,8 +188,8 @@ Namespace UI.Instalaciones
             Catch ex As Maraton.Admin.Exceptions.RequiredFieldException
                 Mensaje.MensajeError(ex.ToString, "", "")
             Catch ex As Exception
-                ' Errors other than a missing required field are only logged, and the user sees no
-                ' message.
+                ' Errors other than a missing required field are logged, and Log.LogError shows
+                ' msg_error.
                 Log.LogError(ex)
             End Try
         End Sub

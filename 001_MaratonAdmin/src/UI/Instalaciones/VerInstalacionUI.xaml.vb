@@ -56,6 +56,7 @@ Namespace UI.Instalaciones
                         ' Re-encoding to BMP lets WPF decode any format that System.Drawing can
                         ' read.
                         IMAGEN.Save(MS, System.Drawing.Imaging.ImageFormat.Bmp)
+                        IMAGEN.Dispose()
                         ' BitmapImage reads from the current position, so the stream must start at
                         ' zero before EndInit.
                         MS.Seek(0, SeekOrigin.Begin)

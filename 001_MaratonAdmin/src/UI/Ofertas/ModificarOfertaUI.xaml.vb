@@ -67,12 +67,12 @@ Partial Public Class ModificarOfertaUI
     End Property
 
     ''' <summary>
-    ''' Blank picker text means no end date. Any other text is parsed with CDate in the current
+    ''' Blank picker text, or the placeholder the setter writes, means no end date. Any other text is parsed with CDate in the current
     ''' culture, which matches the setter's ToShortDateString format.
     ''' </summary>
     Public Property FecBaja() As Nullable(Of Date)
         Get
-            If (String.IsNullOrWhiteSpace(Me.dpFecBaja.Text)) Then
+            If (String.IsNullOrWhiteSpace(Me.dpFecBaja.Text)) OrElse Me.dpFecBaja.Text = Mensaje.MensajeResource("label_seleccione_fecha") Then
                 Return Nothing
             Else
                 Return CDate(Me.dpFecBaja.Text)

@@ -66,8 +66,8 @@ Namespace UI.Patrocinadores
 
         Public Property FecBaja As Date?
             Get
-                ' An empty picker means no end date.
-                If (String.IsNullOrWhiteSpace(Me.dpFecBaja.Text)) Then
+                ' An empty picker, or the placeholder the setter writes, means no end date.
+                If (String.IsNullOrWhiteSpace(Me.dpFecBaja.Text)) OrElse Me.dpFecBaja.Text = Mensaje.MensajeResource("label_seleccione_fecha") Then
                     Return Nothing
                 Else
                     ' CDate parses with the current culture, which matches the ToShortDateString
@@ -115,6 +115,7 @@ Namespace UI.Patrocinadores
 
                         Dim iSS As New System.IO.MemoryStream()
                         i.Save(iSS, System.Drawing.Imaging.ImageFormat.Bmp)
+                        i.Dispose()
                         ' The stream must be rewound to the start, otherwise EndInit finds no data
                         ' after the Save above.
                         iSS.Seek(0, System.IO.SeekOrigin.Begin)

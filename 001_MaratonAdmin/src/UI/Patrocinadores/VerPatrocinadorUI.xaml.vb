@@ -50,6 +50,7 @@ Public Class VerPatrocinadorUI
                     ' Re-encoding to BMP gives BitmapImage a format it can decode. The seek
                     ' returns the new stream to its start before it is handed over.
                     image.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
+                    image.Dispose()
                     ms.Seek(0, SeekOrigin.Begin)
                     bi.StreamSource = ms
                     bi.EndInit()

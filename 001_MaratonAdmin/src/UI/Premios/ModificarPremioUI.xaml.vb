@@ -122,6 +122,7 @@ Partial Public Class ModificarPremioUI
 
                     Dim ms As New MemoryStream
                     imagenConvertida.Save(ms, Imaging.ImageFormat.Bmp)
+                    imagenConvertida.Dispose()
                     ' Save leaves the stream at its end, so without rewinding, BitmapImage would
                     ' read no data.
                     ms.Seek(0, SeekOrigin.Begin)
@@ -182,7 +183,7 @@ Partial Public Class ModificarPremioUI
             Mensaje.MensajeInfo("msg_guardado_ok", "", "")
 
         Catch ex2 As RequiredFieldException
-            ' Only missing-field errors reach the user, and any other failure is only logged.
+            ' Missing-field errors get their own message; Log.LogError logs any other failure and shows msg_error.
             Mensaje.MensajeError(ex2.ToString, "", "")
         Catch ex As Exception
             ' Capturamos la excepción y grabamos el error

@@ -43,6 +43,7 @@ Namespace UI.Premios
                         ' The stored bytes are decoded with System.Drawing and re-encoded as BMP,
                         ' which BitmapImage can decode.
                         image.Save(memoryStream, System.Drawing.Imaging.ImageFormat.Bmp)
+                        image.Dispose()
                         ' Save leaves the position at the end, and BitmapImage reads from the
                         ' current position.
                         memoryStream.Seek(0, System.IO.SeekOrigin.Begin)

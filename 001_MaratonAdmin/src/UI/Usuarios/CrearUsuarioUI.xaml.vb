@@ -182,8 +182,9 @@ Partial Public Class CrearUsuarioUI
                 Dim ctrUsuario As ControladorUsuario = New ControladorUsuario()
 
                 ' The login is checked for uniqueness before the name and surname fields are read.
-                ' An empty name is reported only after the login passes.
-                If (ctrUsuario.ValidarLogin(Login)) Then
+                ' An empty name is reported only after the login passes. The account this page has
+                ' already saved may keep its own login.
+                If (ctrUsuario.ValidarLogin(Login) OrElse ctrUsuario.LoadByLogin(Login).ID_USUARIO = Me._iD_USUARIO) Then
                     Dim usuario As New USUARIO
 
                     With usuario

@@ -183,9 +183,9 @@ Namespace UI.Usuarios
 
         Property FecBaja As Nullable(Of DateTime)
             Get
-                ' An empty picker means no leaving date. Other text is parsed by CDate with the
-                ' current culture.
-                If String.IsNullOrWhiteSpace(dpFecBaja.Text) Then
+                ' An empty picker, or the placeholder the setter writes, means no leaving date.
+                ' Other text is parsed by CDate with the current culture.
+                If String.IsNullOrWhiteSpace(dpFecBaja.Text) OrElse dpFecBaja.Text = Mensaje.MensajeResource("label_seleccione_fecha") Then
                     Return Nothing
                 Else
                     Return CDate(dpFecBaja.Text)
@@ -314,8 +314,8 @@ Namespace UI.Usuarios
                 End If
 
             Catch ex As RequiredFieldException
-                ' Only missing fields and mismatched passwords are shown to the user. Any other
-                ' error is just logged.
+                ' Missing fields and mismatched passwords get their own message. Any other error is
+                ' logged, and Log.LogError shows msg_error.
                 Mensaje.MensajeError(ex.ToString, "", "")
             Catch ex As PasswordEqualsException
                 Mensaje.MensajeError(ex.ToString, "", "")
