@@ -66,6 +66,22 @@ Public Class AccesoTests
     End Sub
 
     <Fact>
+    Public Sub Recordar_sin_servidor_de_correo_da_error_y_conserva_la_contrasena()
+        Dim login = web.Registrar()
+        Dim config = Path.Combine(Sitio.App, "Web.config"), original = File.ReadAllText(config)
+        Try
+            ' Un puerto en el que no escucha ningún servidor de correo; ASP.NET reinicia el sitio con él.
+            File.WriteAllText(config, original.Replace("""CORREO_PORT"" value=""2525""", """CORREO_PORT"" value=""2599"""))
+            Threading.Thread.Sleep(3000)
+            Assert.Contains(Sitio.Texto("msg_error"), New Sitio().Enviar("Acceso/Recordar", "DS_LOGIN", login))
+        Finally
+            File.WriteAllText(config, original)
+            Threading.Thread.Sleep(3000)
+        End Try
+        Assert.Contains(Sitio.Texto("label_sesion_cerrar"), New Sitio().Enviar("Acceso/LogOn", "DS_LOGIN", login, "DS_PASSWORD", "secreta1"))
+    End Sub
+
+    <Fact>
     Public Sub Recordar_un_login_desconocido_lo_dice()
         Assert.Contains(Sitio.Texto("msg_login_no_existe"), web.Enviar("Acceso/Recordar", "DS_LOGIN", "nadie-" & Guid.NewGuid().ToString("N")))
     End Sub
