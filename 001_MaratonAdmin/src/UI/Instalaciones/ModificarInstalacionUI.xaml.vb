@@ -60,8 +60,8 @@ Namespace UI.Instalaciones
         End Property
 
         ''' <summary>
-        ''' Blank text, or the placeholder the setter writes, means there is no deactivation date. Any other text is converted to a date
-        ''' using the current culture.
+        ''' Blank text, or the placeholder the setter writes, means there is no deactivation date.
+        ''' Any other text is converted to a date using the current culture.
         ''' </summary>
         Public Property FecBaja() As Nullable(Of DateTime)
             Get

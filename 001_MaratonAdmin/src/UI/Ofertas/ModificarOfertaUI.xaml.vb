@@ -67,8 +67,9 @@ Partial Public Class ModificarOfertaUI
     End Property
 
     ''' <summary>
-    ''' Blank picker text, or the placeholder the setter writes, means no end date. Any other text is parsed with CDate in the current
-    ''' culture, which matches the setter's ToShortDateString format.
+    ''' Blank picker text, or the placeholder the setter writes, means no end date. Any other text
+    ''' is parsed with CDate in the current culture, which matches the setter's ToShortDateString
+    ''' format.
     ''' </summary>
     Public Property FecBaja() As Nullable(Of Date)
         Get
