@@ -55,7 +55,6 @@ Public Class Utilidad
 
             Dim smtp As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(System.Configuration.ConfigurationManager.AppSettings("CORREO_SMTP"), ConfigurationManager.AppSettings("CORREO_PORT"))
             smtp.EnableSsl = True
-            Dim userState As Object = String.Empty
             Dim NetC As New System.Net.NetworkCredential(ConfigurationManager.AppSettings("CORREO_USER"), System.Configuration.ConfigurationManager.AppSettings("CORREO_PASS"))
             smtp.Credentials = NetC
             ' Sent before the new password is saved: a failed send keeps the old one and reaches the caller.
