@@ -11,9 +11,8 @@ Partial Public Class MvcApplication
 
         RegisterRoutes(RouteTable.Routes)
 
-        Dim str As String = Server.MapPath("~/log4net.config")
         ' Reloads the log4net settings whenever this file changes, so logging changes need no
         ' application restart.
-        log4net.Config.XmlConfigurator.ConfigureAndWatch(New IO.FileInfo(str))
+        log4net.Config.XmlConfigurator.ConfigureAndWatch(New IO.FileInfo(Server.MapPath("~/log4net.config")))
     End Sub
 End Class

@@ -55,9 +55,9 @@ Public Class HomeController
                 ' Each competition's route is rewritten to ~/Kml/<ID>.kml on every request,
                 ' replacing any earlier file of the same ID.
                 ruta = Path.Combine(Server.MapPath("~/Kml/"), CStr(l_competicion(i).ID_COMPETICION) & ".kml")
-                Dim writter As New StreamWriter(ruta)
-                writter.Write(l_competicion(i).OB_RECORRIDO)
-                writter.Close()
+                Dim writer As New StreamWriter(ruta)
+                writer.Write(l_competicion(i).OB_RECORRIDO)
+                writer.Close()
             Next
 
             Return View(db.COMPETICION)
@@ -99,11 +99,11 @@ Public Class HomeController
 
         Try
 
-            Dim l_ofertas As New List(Of PATROCINADOR)
+            Dim l_patrocinadores As New List(Of PATROCINADOR)
 
-            l_ofertas = (From p In db.PATROCINADOR Where p.DT_FECBAJA = Nothing Or p.DT_FECBAJA > Date.Now Select p Order By p.DS_TITULO).ToList()
+            l_patrocinadores = (From p In db.PATROCINADOR Where p.DT_FECBAJA = Nothing Or p.DT_FECBAJA > Date.Now Select p Order By p.DS_TITULO).ToList()
 
-            Return View(l_ofertas)
+            Return View(l_patrocinadores)
 
         Catch ex As Exception
             LogError(ex)
@@ -115,11 +115,11 @@ Public Class HomeController
 
         Try
 
-            Dim l_ofertas As New List(Of CENTRO)
+            Dim l_centros As New List(Of CENTRO)
 
-            l_ofertas = (From p In db.CENTRO Where p.DT_FECBAJA = Nothing Or p.DT_FECBAJA > Date.Now Select p Order By p.DS_TITULO).ToList()
+            l_centros = (From p In db.CENTRO Where p.DT_FECBAJA = Nothing Or p.DT_FECBAJA > Date.Now Select p Order By p.DS_TITULO).ToList()
 
-            Return View(l_ofertas)
+            Return View(l_centros)
 
         Catch ex As Exception
             LogError(ex)

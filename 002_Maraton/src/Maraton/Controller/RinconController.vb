@@ -1,6 +1,5 @@
 Imports System.Web
 Imports System.Web.Mvc
-Imports Maraton.cnn
 Imports Maraton.UTIL
 Imports Maraton.Resources
 Imports System.IO
@@ -45,11 +44,11 @@ Namespace Maraton.Controller
                     idUsu = CType(Session("USUARIO"), USUARIO).ID_USUARIO
                     For i = 0 To listCompet.Count - 1
                         Dim idCompet = listCompet(i).ID_COMPETICION
-                        Dim compet = (From p In bdPerf.INSCRIPCION _
+                        Dim inscrip = (From p In bdPerf.INSCRIPCION _
                            Where p.ID_USUARIO = idUsu _
                            And p.ID_COMPETICION = idCompet _
                            Select p).FirstOrDefault
-                        If IsNothing(compet) Then
+                        If IsNothing(inscrip) Then
                             listCompet(i).DS_COMPETICION = "0"
                         End If
                     Next
