@@ -1,7 +1,6 @@
 Imports System.Configuration
 Imports System.Net
 Imports System.Net.Mail
-Imports Maraton.Admin.Modelo
 Imports Maraton.Admin.Controlador
 Imports System.Windows.Threading
 

@@ -3,7 +3,6 @@ Option Strict On
 Imports Maraton.Admin.Controlador
 Imports System.Windows.Controls.DatePicker
 Imports System.Windows.Controls
-Imports LLBLGenPro
 Imports Maraton.Admin.UTIL
 
 Namespace UI.Comentarios

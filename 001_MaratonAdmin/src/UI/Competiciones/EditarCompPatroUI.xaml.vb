@@ -3,7 +3,6 @@ Imports System.Windows.Controls
 Imports System.Windows.Input
 Imports System.Windows.Navigation
 '-----------------------
-Imports Maraton.Admin.Model
 Imports Maraton.Admin.Controlador
 
 Namespace UI.Competiciones
@@ -121,7 +120,7 @@ Namespace UI.Competiciones
                     Exit Sub
                 End If
 
-                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosNoRel.SelectedItem, MODEL.PATROCINADOR).ID_PATROCINADOR
+                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosNoRel.SelectedItem, PATROCINADOR).ID_PATROCINADOR
                 Dim ctrlPatroCompet As New ControladorPatrocinadorCompeticion
 
                 ctrlPatroCompet.Guardar(Me._iD_COMPETICION, iD_PATROCINADOR)
@@ -148,7 +147,7 @@ Namespace UI.Competiciones
                 ' The linked list holds VW_PATROCINADOR_COMPETICION rows, while the unlinked list
                 ' holds PATROCINADOR entities. Each cast must match the type the matching Load
                 ' method returns, or it throws and the error is only logged.
-                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosRel.SelectedItem, MODEL.VW_PATROCINADOR_COMPETICION).ID_PATROCINADOR
+                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosRel.SelectedItem, VW_PATROCINADOR_COMPETICION).ID_PATROCINADOR
                 Dim ctrlPatroCompet As New ControladorPatrocinadorCompeticion
 
                 ctrlPatroCompet.Borrar(Me._iD_COMPETICION, iD_PATROCINADOR)
@@ -174,7 +173,7 @@ Namespace UI.Competiciones
                     Exit Sub
                 End If
 
-                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosRel.SelectedItem, MODEL.VW_PATROCINADOR_COMPETICION).ID_PATROCINADOR
+                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosRel.SelectedItem, VW_PATROCINADOR_COMPETICION).ID_PATROCINADOR
                 Dim ctrlPatroCompet As New ControladorPatrocinadorCompeticion
 
                 ctrlPatroCompet.Borrar(Me._iD_COMPETICION, iD_PATROCINADOR)
@@ -200,7 +199,7 @@ Namespace UI.Competiciones
                     Exit Sub
                 End If
 
-                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosNoRel.SelectedItem, MODEL.PATROCINADOR).ID_PATROCINADOR
+                Dim iD_PATROCINADOR As Integer = CType(Me.gdDatosNoRel.SelectedItem, PATROCINADOR).ID_PATROCINADOR
                 Dim ctrlPatroCompet As New ControladorPatrocinadorCompeticion
 
                 ctrlPatroCompet.Guardar(Me._iD_COMPETICION, iD_PATROCINADOR)

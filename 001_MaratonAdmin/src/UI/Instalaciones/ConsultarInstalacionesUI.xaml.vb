@@ -1,9 +1,7 @@
 Imports System.Windows
 Imports System.Windows.Controls
 Imports Maraton.Admin.UTIL
-Imports Maraton.Admin.BO
 Imports Maraton.Admin.Controlador
-Imports Maraton.Admin.ExceptionsBO
 
 Namespace UI.Instalaciones
 Public Class ConsultarInstalacionesUI

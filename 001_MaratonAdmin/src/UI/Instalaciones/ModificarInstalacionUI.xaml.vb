@@ -1,5 +1,4 @@
 Imports Maraton.Admin.Controlador
-Imports Maraton.Admin.DAO
 Imports Maraton.Admin.Exceptions
 Imports Maraton.Admin.UTIL
 Imports System.Drawing

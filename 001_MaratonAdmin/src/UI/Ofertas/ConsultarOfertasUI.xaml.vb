@@ -1,6 +1,4 @@
 Imports Maraton.Admin.Controlador
-Imports Maraton.Admin.model.dto
-Imports Maraton.Admin.UI.Utils
 Imports Maraton.Admin.UTIL
 
 Namespace UI.Ofertas

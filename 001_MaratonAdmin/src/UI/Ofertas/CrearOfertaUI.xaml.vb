@@ -1,6 +1,5 @@
 Imports Maraton.Admin.Exceptions
 Imports Maraton.Admin.UTIL
-Imports Maraton.Admin.model.dto
 Imports Maraton.Admin.Controlador
 
 Namespace UI.Ofertas

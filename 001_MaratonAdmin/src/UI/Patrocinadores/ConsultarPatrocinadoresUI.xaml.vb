@@ -1,6 +1,5 @@
 Imports System.Windows
 Imports System.Windows.Controls
-Imports Maraton.Admin.Entidades
 Imports Maraton.Admin.Controlador
 Imports Maraton.Admin.UTIL
 Namespace UI.Patrocinadores
@@ -48,7 +47,7 @@ Namespace UI.Patrocinadores
 
                 ' The cast requires every list item to be a PATROCINADOR; any other type throws
                 ' and the error is logged.
-                Dim item As Entidades.PATROCINADOR = CType(gdDatos.SelectedItem, Entidades.PATROCINADOR)
+                Dim item As PATROCINADOR = CType(gdDatos.SelectedItem, PATROCINADOR)
                 Dim idPpatr As Integer = item.ID_PATROCINADOR
 
                 ' This requires the main window to be of type Main and to expose the contenido
@@ -66,7 +65,7 @@ Namespace UI.Patrocinadores
                     Exit Try
                 End If
 
-                Dim item As Entidades.PATROCINADOR = CType(gdDatos.SelectedItem, Entidades.PATROCINADOR)
+                Dim item As PATROCINADOR = CType(gdDatos.SelectedItem, PATROCINADOR)
                 Dim idPpatr As Integer = item.ID_PATROCINADOR
 
                 CType(Application.Current.MainWindow, Main).contenido.Navigate(New VerPatrocinadorUI(idPpatr))
@@ -86,7 +85,7 @@ Namespace UI.Patrocinadores
                     Exit Try
                 End If
 
-                Dim item As Entidades.PATROCINADOR = CType(gdDatos.SelectedItem, Entidades.PATROCINADOR)
+                Dim item As PATROCINADOR = CType(gdDatos.SelectedItem, PATROCINADOR)
                 Dim idPpatr As Integer = item.ID_PATROCINADOR
 
                 CType(Application.Current.MainWindow, Main).contenido.Navigate(New VerPatrocinadorUI(idPpatr))
