@@ -12,13 +12,13 @@ Public Class ControladorUsuario
     Public Sub Guardar(ByVal objUsuario As USUARIO, ByVal iD_CENTRO As Integer)
         Try
 
-            Dim cUsuario As New ControladorCentro
+            Dim ctrlCentro As New ControladorCentro
 
             ' An ID_USUARIO of 0 marks a new user to insert. Any other value updates the stored
             ' row with that key.
             If (objUsuario.ID_USUARIO.ToString.Equals("0")) Then
                 ' A center of 0 (the combo's prompt) leaves the new user without one.
-                If iD_CENTRO <> 0 Then objUsuario.ID_CENTRO = CInt(cUsuario.LoadByPK(iD_CENTRO).EntityKey.EntityKeyValues(0).Value)
+                If iD_CENTRO <> 0 Then objUsuario.ID_CENTRO = CInt(ctrlCentro.LoadByPK(iD_CENTRO).EntityKey.EntityKeyValues(0).Value)
                 objModel.AddToUSUARIO(objUsuario)
             Else
                 Dim objUsuarioEnBD As New USUARIO
@@ -48,7 +48,7 @@ Public Class ControladorUsuario
                     ' A center of 0 detaches the user, and ValidarUsuario then rejects every login
                     ' for that user.
                     If iD_CENTRO <> 0 Then
-                        .ID_CENTRO = CInt(cUsuario.LoadByPK(iD_CENTRO).EntityKey.EntityKeyValues(0).Value)
+                        .ID_CENTRO = CInt(ctrlCentro.LoadByPK(iD_CENTRO).EntityKey.EntityKeyValues(0).Value)
                     Else
                         .ID_CENTRO = Nothing
                     End If
@@ -128,13 +128,13 @@ Public Class ControladorUsuario
 
         Try
 
-            Dim dsUsuarios As List(Of USUARIO)
+            Dim listUsuarios As List(Of USUARIO)
 
             If (boActivos) Then
-                dsUsuarios = LoadActivos()
+                listUsuarios = LoadActivos()
             Else
                 ' This branch also includes deactivated users.
-                dsUsuarios = (From p In objModel.USUARIO).ToList()
+                listUsuarios = (From p In objModel.USUARIO).ToList()
             End If
 
             ' The placeholder item sits at index 0 with ID_USUARIO 0, so a selected value of 0
@@ -143,12 +143,12 @@ Public Class ControladorUsuario
             objSeleccione.ID_USUARIO = 0
             objSeleccione.DS_LOGIN = UTIL.Mensaje.MensajeResource("msg_seleccione_usuario")
 
-            dsUsuarios.Insert(0, objSeleccione)
+            listUsuarios.Insert(0, objSeleccione)
 
             'Cargar el CB USUARIOS
             comboUsuarios.DisplayMemberPath = "DS_LOGIN"
             comboUsuarios.SelectedValuePath = "ID_USUARIO"
-            comboUsuarios.ItemsSource = dsUsuarios
+            comboUsuarios.ItemsSource = listUsuarios
             comboUsuarios.SelectedIndex = 0
 
 

@@ -88,8 +88,8 @@ Namespace UI
                 End If
 
 
-            Catch ex1 As RequiredFieldException
-                UTIL.Mensaje.MensajeError(ex1.ToString(), "", "")
+            Catch ex As RequiredFieldException
+                UTIL.Mensaje.MensajeError(ex.ToString(), "", "")
 
             Catch ex As Exception
                 ' Other errors are only logged, and the window stays open.

@@ -16,7 +16,7 @@ Namespace UTIL
         Public Shared EXTENSIONES_GPS As String = Mensaje.MensajeResource("msg_recorrido_recorridos") & "|*.Kml"
 
         Public Shared Function Encriptar(ByVal StrPass As String) As String
-            Dim ENC As String = ""
+            Dim strHash As String = ""
             Try
                 Dim ByteSourceText() As Byte
                 ByteSourceText = System.Text.Encoding.UTF8.GetBytes(StrPass)
@@ -24,12 +24,12 @@ Namespace UTIL
                 Dim ByteHash As Byte() = Md5.ComputeHash(ByteSourceText)
                 Md5.Clear()
                 For i As Integer = 0 To ByteHash.Length - 1
-                    ENC += ByteHash(i).ToString("x")
+                    strHash += ByteHash(i).ToString("x")
                 Next
             Catch ex As Exception
                 Throw ex
             End Try
-            Return ENC
+            Return strHash
         End Function
 
         Private Shared Function GenerarClave() As String
@@ -49,8 +49,7 @@ Namespace UTIL
 
         Public Shared Function GetSession() As USUARIO
             Try
-                Dim myUsuario As USUARIO = DirectCast(Windows.Application.Current.Properties("usuario"), USUARIO)
-                Return myUsuario
+                Return DirectCast(Windows.Application.Current.Properties("usuario"), USUARIO)
             Catch ex As Exception
                 Throw ex
             End Try
@@ -70,7 +69,7 @@ Namespace UTIL
 
                 ObjUsuario.DS_USUMOD = Utilidad.USUARIO_ADM
 
-                Dim USUARIO_NEW As New ControladorUsuario
+                Dim ctrlUsuario As New ControladorUsuario
                 Dim iD_CENTRO As Integer = ObjUsuario.CENTROReference.Value.ID_CENTRO
 
                 Dim SmtpClient As New System.Net.Mail.SmtpClient(ConfigurationManager.AppSettings("CORREO_SMTP"), CInt(ConfigurationManager.AppSettings("CORREO_PORT")))
@@ -79,7 +78,7 @@ Namespace UTIL
                 SmtpClient.Credentials = NetworkCredential
                 ' Sent before the new password is saved: a failed send keeps the old one and reaches the caller.
                 SmtpClient.Send(MailMessage)
-                USUARIO_NEW.Guardar(ObjUsuario, iD_CENTRO)
+                ctrlUsuario.Guardar(ObjUsuario, iD_CENTRO)
 
             Catch ex As Exception
                 Throw ex

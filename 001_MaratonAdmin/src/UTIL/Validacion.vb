@@ -7,8 +7,7 @@ Public Class Validacion
 
     Private Shared Function Estilo(ByVal key As String) As Windows.Style
         Try
-            Dim l As Object = DirectCast(Windows.Application.Current.Resources(key), Windows.Style)
-            Return l
+            Return DirectCast(Windows.Application.Current.Resources(key), Windows.Style)
         Catch ex As Exception
             Throw ex
         End Try

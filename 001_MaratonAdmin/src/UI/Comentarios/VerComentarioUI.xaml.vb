@@ -42,15 +42,15 @@ Partial Public Class VerComentarioUI
 
         ' This assumes the main window is a Main. Any other type makes CType throw
         ' InvalidCastException.
-        Dim content As Frame = CType(Windows.Application.Current.MainWindow, Main).contenido
+        Dim frame As Frame = CType(Windows.Application.Current.MainWindow, Main).contenido
 
         'Volver
-        If content.NavigationService.CanGoBack Then
-            content.NavigationService.GoBack()
+        If frame.NavigationService.CanGoBack Then
+            frame.NavigationService.GoBack()
         Else
             ' With no history to go back to, the frame is emptied and the main logo is shown
             ' again.
-            content.Content = Nothing
+            frame.Content = Nothing
             CType(Windows.Application.Current.MainWindow, Main).logo.Visibility = Windows.Visibility.Visible
         End If
 
@@ -64,10 +64,10 @@ Partial Public Class VerComentarioUI
         Try
 
             'Inactivar
-            Dim LControllerLocal As New ControladorComentario
+            Dim ctrlComentario As New ControladorComentario
             ' True withdraws the comment. The controls below change only if Guardar does not
             ' throw.
-            LControllerLocal.Guardar(_iD_COMENTARIO, True)
+            ctrlComentario.Guardar(_iD_COMENTARIO, True)
 
             chbActivo.IsChecked = False
             ' This shows the local clock's date, not a value read back from storage.
@@ -85,8 +85,8 @@ Partial Public Class VerComentarioUI
 
         Try
 
-            Dim LControllerLocal As New ControladorComentario
-            LControllerLocal.Guardar(_iD_COMENTARIO, False)
+            Dim ctrlComentario As New ControladorComentario
+            ctrlComentario.Guardar(_iD_COMENTARIO, False)
 
             chbActivo.IsChecked = True
             dpFecBaja.Text = String.Empty
@@ -105,12 +105,12 @@ Partial Public Class VerComentarioUI
     Private Sub CargarRegistro()
 
         Try
-            Dim LControllerLocal As New ControladorComentario
-            Dim LBOLocal As New COMENTARIO
+            Dim ctrlComentario As New ControladorComentario
+            Dim objComentario As New COMENTARIO
 
-            LBOLocal = LControllerLocal.LoadByPK(_iD_COMENTARIO)
+            objComentario = ctrlComentario.LoadByPK(_iD_COMENTARIO)
 
-            With LBOLocal
+            With objComentario
 
 
                 chbActivo.IsChecked = CType(.BO_ACTIVO, Boolean)

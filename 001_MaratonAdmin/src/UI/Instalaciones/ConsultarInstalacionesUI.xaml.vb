@@ -40,8 +40,8 @@ Public Class ConsultarInstalacionesUI
 
         Try
             ' Carga de centros
-            Dim oCentro As New ControladorCentro
-            oCentro.CargarCBCentros(Me.cbCentro, False)
+            Dim ctrlCentro As New ControladorCentro
+            ctrlCentro.CargarCBCentros(Me.cbCentro, False)
 
             ' Carga de grid 
             BindGrid()

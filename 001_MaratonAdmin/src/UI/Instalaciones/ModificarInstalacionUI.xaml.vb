@@ -195,8 +195,8 @@ Namespace UI.Instalaciones
 
         Private Sub ModificarInstalacionUI_Loaded(sender As Object, e As EventArgs) Handles Me.Loaded
             Try
-                Dim oCentro As New ControladorCentro
-                oCentro.CargarCBCentros(cbCentro, True)
+                Dim ctrlCentro As New ControladorCentro
+                ctrlCentro.CargarCBCentros(cbCentro, True)
                 ' This must run after the combo is filled, because the record's centre can only be
                 ' selected if it is already among the items.
                 CargarRegistro()

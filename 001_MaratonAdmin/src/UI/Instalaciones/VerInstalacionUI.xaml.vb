@@ -22,11 +22,11 @@ Namespace UI.Instalaciones
 
         Private Sub CargarRegistro()
             Try
-                Dim CnI As New ControladorInstalacion
-                Dim INSTALACIONBE As New INSTALACION
+                Dim ctrlInstalacion As New ControladorInstalacion
+                Dim objInstalacion As New INSTALACION
 
-                INSTALACIONBE = CnI.LoadByPK(Me._iD_INSTALACION)
-                With INSTALACIONBE
+                objInstalacion = ctrlInstalacion.LoadByPK(Me._iD_INSTALACION)
+                With objInstalacion
 
                     txtNombre.Text = .DS_TITULO
                     txtDescripcion.Text = .DS_INSTALACION
@@ -42,25 +42,25 @@ Namespace UI.Instalaciones
 
                         ' Or Else: Cargamos la imagen del Array
                         Dim DATA As Byte() = .OB_IMAGEN
-                        Dim MS_ As New MemoryStream()
-                        MS_.Write(DATA, 0, DATA.Length)
+                        Dim msDatos As New MemoryStream()
+                        msDatos.Write(DATA, 0, DATA.Length)
                         ' Write leaves the position at the end, so it is rewound before FromStream
                         ' reads.
-                        MS_.Position = 0
+                        msDatos.Position = 0
                         ' Ahora que tenemos el Stream, pasamos cargamos la imagen
-                        Dim IMAGEN As System.Drawing.Image = System.Drawing.Image.FromStream(MS_)
+                        Dim IMAGEN As System.Drawing.Image = System.Drawing.Image.FromStream(msDatos)
                         ' Y finalmente a BITMAPIMAGE
                         Dim BITMAP As New BitmapImage
                         BITMAP.BeginInit()
-                        Dim MS As New MemoryStream()
+                        Dim msBmp As New MemoryStream()
                         ' Re-encoding to BMP lets WPF decode any format that System.Drawing can
                         ' read.
-                        IMAGEN.Save(MS, System.Drawing.Imaging.ImageFormat.Bmp)
+                        IMAGEN.Save(msBmp, System.Drawing.Imaging.ImageFormat.Bmp)
                         IMAGEN.Dispose()
                         ' BitmapImage reads from the current position, so the stream must start at
                         ' zero before EndInit.
-                        MS.Seek(0, SeekOrigin.Begin)
-                        BITMAP.StreamSource = MS
+                        msBmp.Seek(0, SeekOrigin.Begin)
+                        BITMAP.StreamSource = msBmp
                         BITMAP.EndInit()
                         imgInstalacion.Source = BITMAP
                     End If
@@ -74,10 +74,10 @@ Namespace UI.Instalaciones
 
         Private Sub VerInstalacionUI_Loaded(sender As Object, e As EventArgs) Handles Me.Loaded
             Try
-                Dim CnC As New ControladorCentro
+                Dim ctrlCentro As New ControladorCentro
                 ' The combo is filled before the record loads so that SelectedValue can find the
                 ' matching centre.
-                CnC.CargarCBCentros(Me.cbCentro, False)
+                ctrlCentro.CargarCBCentros(Me.cbCentro, False)
 
                 ' Cargamos los datos de la Instalación
                 CargarRegistro()
@@ -89,9 +89,7 @@ Namespace UI.Instalaciones
 
         Private Sub btnModificar_Click(sender As Object, e As RoutedEventArgs) Handles btnModificar.Click
             Try
-                Dim VI As New ModificarInstalacionUI(Me._iD_INSTALACION)
-                Dim M As Main = DirectCast(Application.Current.MainWindow, Main)
-                M.contenido.Navigate(VI)
+                DirectCast(Application.Current.MainWindow, Main).contenido.Navigate(New ModificarInstalacionUI(Me._iD_INSTALACION))
             Catch ex As Exception
                 UTIL.Log.LogError(ex)
             End Try

@@ -150,8 +150,8 @@ Partial Public Class ModificarOfertaUI
             controlador.Guardar(nuevo, Me.Centro)
 
             Mensaje.MensajeInfo("msg_guardado_ok", "", "")
-        Catch RTEx As RequiredFieldException
-            Maraton.Admin.UTIL.Mensaje.MensajeError(RTEx.ToString, "", "")
+        Catch ex As RequiredFieldException
+            Maraton.Admin.UTIL.Mensaje.MensajeError(ex.ToString, "", "")
         Catch ex As Exception
             Maraton.Admin.UTIL.Log.LogError(ex)
 
@@ -160,11 +160,11 @@ Partial Public Class ModificarOfertaUI
 
     Private Sub ModificarOfertaUI_Loaded(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Loaded
         Try
-            Dim cntr As New ControladorCentro()
+            Dim ctrlCentro As New ControladorCentro()
 
             ' The combo must be filled before CargarRegistro, or the offer's centre cannot be
             ' matched and selected.
-            cntr.CargarCBCentros(Me.cbCentro, True)
+            ctrlCentro.CargarCBCentros(Me.cbCentro, True)
 
             CargarRegistro()
         Catch ex As Exception

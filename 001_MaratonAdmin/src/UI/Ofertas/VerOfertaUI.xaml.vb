@@ -41,11 +41,11 @@ Partial Public Class VerOfertaUI
 
     Private Sub VerOfertaUI_Loaded(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Loaded
         Try
-            Dim cntr As New ControladorCentro()
+            Dim ctrlCentro As New ControladorCentro()
 
             ' The combo is filled before the record is loaded so the selected centre id can match
             ' an item.
-            cntr.CargarCBCentros(Me.cbCentro, False)
+            ctrlCentro.CargarCBCentros(Me.cbCentro, False)
 
             CargarRegistro()
         Catch ex As Exception

@@ -109,20 +109,20 @@ Namespace UI.Patrocinadores
                         ms.Position = 0
                         ' The stored bytes are decoded with System.Drawing and re-encoded as BMP
                         ' before being handed to the WPF BitmapImage.
-                        Dim i = System.Drawing.Image.FromStream(ms)
-                        Dim ii = New BitmapImage()
-                        ii.BeginInit()
+                        Dim imagen = System.Drawing.Image.FromStream(ms)
+                        Dim bmp = New BitmapImage()
+                        bmp.BeginInit()
 
-                        Dim iSS As New System.IO.MemoryStream()
-                        i.Save(iSS, System.Drawing.Imaging.ImageFormat.Bmp)
-                        i.Dispose()
+                        Dim msBmp As New System.IO.MemoryStream()
+                        imagen.Save(msBmp, System.Drawing.Imaging.ImageFormat.Bmp)
+                        imagen.Dispose()
                         ' The stream must be rewound to the start, otherwise EndInit finds no data
                         ' after the Save above.
-                        iSS.Seek(0, System.IO.SeekOrigin.Begin)
+                        msBmp.Seek(0, System.IO.SeekOrigin.Begin)
 
-                        ii.StreamSource = iSS
-                        ii.EndInit()
-                        Me.imgLogotipo.Source = ii
+                        bmp.StreamSource = msBmp
+                        bmp.EndInit()
+                        Me.imgLogotipo.Source = bmp
                     End If
 
                 End With

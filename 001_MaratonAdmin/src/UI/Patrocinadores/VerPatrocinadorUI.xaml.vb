@@ -34,14 +34,14 @@ Public Class VerPatrocinadorUI
                 ' La imagen
                 If .OB_LOGOTIPO IsNot Nothing Then
                     Dim bytes As Byte() = .OB_LOGOTIPO
-                    ' Init a memory stream with out image data.
-                    Dim sChart As New System.IO.MemoryStream()
-                    sChart.Write(bytes, 0, bytes.Length)
+                    ' Init a memory stream with our image data.
+                    Dim msDatos As New System.IO.MemoryStream()
+                    msDatos.Write(bytes, 0, bytes.Length)
                     ' Rewind after writing, otherwise FromStream would start reading at the end of
                     ' the stream.
-                    sChart.Position = 0
-                    ' Create an image form the stream.
-                    Dim image As Drawing.Image = System.Drawing.Image.FromStream(sChart)
+                    msDatos.Position = 0
+                    ' Create an image from the stream.
+                    Dim image As Drawing.Image = System.Drawing.Image.FromStream(msDatos)
                     ' BitmapImage to hold the result.
                     Dim bi As New BitmapImage()
                     bi.BeginInit()

@@ -110,12 +110,12 @@ Partial Public Class ModificarPremioUI
                 Fecha = .DT_FECHA
                 If .OB_PREMIO IsNot Nothing Then
                     Dim byteImg As Byte() = .OB_PREMIO
-                    Dim ms2 As New MemoryStream
-                    ms2.Write(byteImg, 0, byteImg.Length)
-                    ms2.Position = 0
+                    Dim msDatos As New MemoryStream
+                    msDatos.Write(byteImg, 0, byteImg.Length)
+                    msDatos.Position = 0
                     ' GDI+ decodes the stored bytes, which are then re-encoded as BMP in a second
                     ' stream so the BitmapImage always receives one known format.
-                    Dim imagenConvertida As Image = System.Drawing.Image.FromStream(ms2)
+                    Dim imagenConvertida As Image = System.Drawing.Image.FromStream(msDatos)
 
                     Dim image As BitmapImage = New BitmapImage()
                     image.BeginInit()
@@ -182,9 +182,9 @@ Partial Public Class ModificarPremioUI
             controladoraPremio.Guardar(premio)
             Mensaje.MensajeInfo("msg_guardado_ok", "", "")
 
-        Catch ex2 As RequiredFieldException
+        Catch ex As RequiredFieldException
             ' Missing-field errors get their own message; Log.LogError logs any other failure and shows msg_error.
-            Mensaje.MensajeError(ex2.ToString, "", "")
+            Mensaje.MensajeError(ex.ToString, "", "")
         Catch ex As Exception
             ' Capturamos la excepción y grabamos el error
             Log.LogError(ex)

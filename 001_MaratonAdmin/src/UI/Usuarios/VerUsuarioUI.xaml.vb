@@ -84,8 +84,7 @@ Namespace UI.Usuarios
                 _frame.NavigationService.GoBack()
             Else
                 _frame.Content = Nothing
-                Dim mainWindow2 As Main = Application.Current.MainWindow
-                mainWindow2.logo.Visibility = Windows.Visibility.Visible
+                mainWindow.logo.Visibility = Windows.Visibility.Visible
             End If
         End Sub
     End Class
