@@ -54,7 +54,7 @@ Namespace UI
             End Try
         End Sub
 
-        Private Sub Login_Loaded(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Loaded
+        Private Sub RecuperarPass_Loaded(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Loaded
             txtLogin.Focus()
         End Sub
 

@@ -73,11 +73,11 @@ Namespace UI.Centros
         End Sub
 
         Private Sub btnVolver_Click(sender As Object, e As RoutedEventArgs) Handles btnVolver.Click
-            Dim contnt = (CType(Application.Current.MainWindow, Main).contenido)
-            If contnt.NavigationService.CanGoBack Then
-                contnt.NavigationService.GoBack()
+            Dim frame = (CType(Application.Current.MainWindow, Main).contenido)
+            If frame.NavigationService.CanGoBack Then
+                frame.NavigationService.GoBack()
             Else
-                contnt.Content = Nothing : CType(Application.Current.MainWindow, Main).logo.Visibility = System.Windows.Visibility.Visible
+                frame.Content = Nothing : CType(Application.Current.MainWindow, Main).logo.Visibility = System.Windows.Visibility.Visible
             End If
         End Sub
 

@@ -92,12 +92,10 @@ Partial Public Class ModificarCentroUI
 
     Public Property FecBaja() As DateTime?
         Get
-            Dim temp As DateTime?
-
             ' A blank picker, or the placeholder the setter writes, gives Nothing, so no closing
             ' date is saved.
             If String.IsNullOrWhiteSpace(dpFecBaja.Text) OrElse dpFecBaja.Text = Mensaje.MensajeResource("label_seleccione_fecha") Then
-                Return temp
+                Return Nothing
             Else
                 Return CDate(dpFecBaja.Text)
             End If

@@ -64,13 +64,13 @@ Namespace UI.Centros
         End Sub
 
         Private Sub btnVolver_Click(sender As System.Object, e As System.Windows.RoutedEventArgs) Handles btnVolver.Click
-            Dim contnt = (CType(Application.Current.MainWindow, Main).contenido)
+            Dim frame = (CType(Application.Current.MainWindow, Main).contenido)
             ' With no journal entry to return to, the frame is cleared and the logo shown again
             ' instead.
-            If contnt.NavigationService.CanGoBack Then
-                contnt.NavigationService.GoBack()
+            If frame.NavigationService.CanGoBack Then
+                frame.NavigationService.GoBack()
             Else
-                contnt.Content = Nothing : CType(Application.Current.MainWindow, Main).logo.Visibility = System.Windows.Visibility.Visible
+                frame.Content = Nothing : CType(Application.Current.MainWindow, Main).logo.Visibility = System.Windows.Visibility.Visible
             End If
 
         End Sub

@@ -12,20 +12,20 @@ Namespace UI.Comentarios
         ''' </summary>
         Private Sub BindGrid()
             Try
-                Dim data As New ControladorComentario
-                Dim tmp = data.LoadByFilter(txtDescripcion.Text, cbUsuario.SelectedValue)
+                Dim ctrlComentario As New ControladorComentario
+                Dim listComentarios = ctrlComentario.LoadByFilter(txtDescripcion.Text, cbUsuario.SelectedValue)
                 ' After the loop, Nombre holds only the last comment's user name. An empty result
                 ' leaves it unchanged. A comment with no loaded user throws here, before the grid
                 ' is rebound.
-                For i As Integer = 0 To tmp.Count - 1
-                    With tmp.Item(i)
+                For i As Integer = 0 To listComentarios.Count - 1
+                    With listComentarios.Item(i)
                         Me.Nombre = (.USUARIOReference.Value.DS_NOMBRE & " " & _
                                     .USUARIOReference.Value.DS_APELLIDO1 & " " & _
                                     .USUARIOReference.Value.DS_APELLIDO2)
                     End With
                 Next
 
-                gdDatos.ItemsSource = tmp
+                gdDatos.ItemsSource = listComentarios
             Catch ex As Exception
                 Throw ex
 
@@ -34,10 +34,10 @@ Namespace UI.Comentarios
 
         Private Sub ConsultarComentariosUI_Loaded(sender As System.Object, e As System.EventArgs) Handles MyBase.Loaded
             Try
-                Dim data As New ControladorUsuario
+                Dim ctrlUsuario As New ControladorUsuario
                 ' The user list is filled before the first bind, so the initial query uses
                 ' whatever selection loading leaves.
-                data.CargarCBUsuarios(cbUsuario, False)
+                ctrlUsuario.CargarCBUsuarios(cbUsuario, False)
                 BindGrid()
 
             Catch ex As Exception

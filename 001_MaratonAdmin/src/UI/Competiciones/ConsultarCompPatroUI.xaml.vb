@@ -28,7 +28,7 @@ Public Class ConsultarCompPatroUI
         End Try
     End Sub
 
-    Private Sub ConsultarPatrocinadoresUI_Loaded(sender As Object, e As System.EventArgs) Handles Me.Loaded
+    Private Sub ConsultarCompPatroUI_Loaded(sender As Object, e As System.EventArgs) Handles Me.Loaded
         Try
             Dim dao As New Controlador.ControladorCompeticion()
             ' If this lookup throws, BindGrid is skipped and the grid stays empty until the user
@@ -56,12 +56,12 @@ Public Class ConsultarCompPatroUI
                 ' Rows are VW_PATROCINADOR_COMPETICION view rows; the sponsor ID is passed, not
                 ' the competition ID.
                 Dim cod As Integer = CType(gdDatos.SelectedItem, VW_PATROCINADOR_COMPETICION).ID_PATROCINADOR
-                Dim nue As New Patrocinadores.VerPatrocinadorUI(cod)
+                Dim verPatrocinador As New Patrocinadores.VerPatrocinadorUI(cod)
                 ' Set after construction and before navigating, so the sponsor page opens
                 ' read-only.
-                nue.btnModificar.IsEnabled = False
+                verPatrocinador.btnModificar.IsEnabled = False
                 Dim vMain As Main = System.Windows.Application.Current.MainWindow
-                vMain.contenido.Navigate(nue)
+                vMain.contenido.Navigate(verPatrocinador)
             End If
         Catch ex As Exception
             Log.LogError(ex)
@@ -74,10 +74,10 @@ Public Class ConsultarCompPatroUI
                 Mensaje.MensajeWarn("msg_grid_seleccioneRegistro", "", "")
             Else
                 Dim cod As Integer = CType(gdDatos.SelectedItem, VW_PATROCINADOR_COMPETICION).ID_PATROCINADOR
-                Dim nue As New Patrocinadores.VerPatrocinadorUI(cod)
-                nue.btnModificar.IsEnabled = False
+                Dim verPatrocinador As New Patrocinadores.VerPatrocinadorUI(cod)
+                verPatrocinador.btnModificar.IsEnabled = False
                 Dim vMain As Main = System.Windows.Application.Current.MainWindow
-                vMain.contenido.Navigate(nue)
+                vMain.contenido.Navigate(verPatrocinador)
             End If
         Catch ex As Exception
             Log.LogError(ex)

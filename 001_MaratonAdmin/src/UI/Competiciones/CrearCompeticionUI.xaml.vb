@@ -61,7 +61,7 @@ Public Class CrearCompeticionUI
     Private Sub btnGuardar_Click(sender As Object, e As RoutedEventArgs) Handles btnGuardar.Click
         Try
 
-            Dim c As New Controlador.ControladorCompeticion
+            Dim ctrlCompeticion As New Controlador.ControladorCompeticion
 
             ' Nombre is read before Descripcion, so when both are empty only the name field is
             ' marked before the exception stops the save.
@@ -91,15 +91,15 @@ Public Class CrearCompeticionUI
                 Dim byteArray As Byte() = br.ReadBytes(br.BaseStream.Length)
                 br.Close()
 
-                Dim x As String = Text.Encoding.UTF8.GetString(byteArray)
+                Dim strRecorrido As String = Text.Encoding.UTF8.GetString(byteArray)
 
                 ' Drops everything up to the first '>', so "<?xml version="1.0"?><gpx>" is stored
                 ' as "<gpx>".
-                If x.StartsWith("<?xml") Then
-                    x = x.Remove(0, x.IndexOf(">") + 1)
+                If strRecorrido.StartsWith("<?xml") Then
+                    strRecorrido = strRecorrido.Remove(0, strRecorrido.IndexOf(">") + 1)
                 End If
 
-                comp.OB_RECORRIDO = x
+                comp.OB_RECORRIDO = strRecorrido
 
             Else
                 If hdXML.Content Is Nothing Then
@@ -109,7 +109,7 @@ Public Class CrearCompeticionUI
                 End If
             End If
 
-            c.Guardar(comp)
+            ctrlCompeticion.Guardar(comp)
 
             Mensaje.MensajeInfo("msg_guardado_ok", "", "")
 

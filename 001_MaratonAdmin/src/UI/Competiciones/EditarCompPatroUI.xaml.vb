@@ -64,13 +64,13 @@ Namespace UI.Competiciones
 
 #End Region
 
-#Region "Metodos Privados"
+#Region "Eventos"
 
         ''' <summary>
         ''' Errors are only logged, so a failure here leaves the page open with empty lists. If
         ''' LoadByPK returns Nothing, reading DS_TITULO throws and neither list is bound.
         ''' </summary>
-        Private Sub ConsultarPatrocinadoresUI_Loaded(sender As System.Object, e As System.EventArgs) Handles Me.Loaded
+        Private Sub EditarCompPatroUI_Loaded(sender As System.Object, e As System.EventArgs) Handles Me.Loaded
 
             Try
 

@@ -83,12 +83,9 @@ Namespace UI.Competiciones
                     Validacion.DesmarcarCampos(lblFecha, dpFecha)
                 End If
 
-                Dim date_out As Date?
                 ' Parsed with the current culture, the same one ToShortDateString uses in the
                 ' setter.
-                date_out = CDate(dpFecha.Text)
-
-                Return date_out
+                Return CDate(dpFecha.Text)
             End Get
 
             Set(ByVal value As Date?)
@@ -144,8 +141,8 @@ Namespace UI.Competiciones
             Dim oControlador As ControladorCompeticion
             Dim oCOMPETICION As COMPETICION
             Dim oBinaryReader As BinaryReader
-            Dim oImageAsBytes() As Byte
-            Dim Contenido As String
+            Dim oRecorridoAsBytes() As Byte
+            Dim strRecorrido As String
             Try
                 oControlador = New ControladorCompeticion()
                 oCOMPETICION = New COMPETICION()
@@ -172,17 +169,17 @@ Namespace UI.Competiciones
                         oBinaryReader = New BinaryReader(File.Open(txtRecorrido.Text, FileMode.Open, FileAccess.Read))
                         ' Files over 4 MB are refused when chosen, so the length fits in an
                         ' Integer.
-                        oImageAsBytes = oBinaryReader.ReadBytes(CInt(oBinaryReader.BaseStream.Length))
+                        oRecorridoAsBytes = oBinaryReader.ReadBytes(CInt(oBinaryReader.BaseStream.Length))
                         oBinaryReader.Close()
-                        Contenido = System.Text.Encoding.UTF8.GetString(oImageAsBytes)
+                        strRecorrido = System.Text.Encoding.UTF8.GetString(oRecorridoAsBytes)
 
                         ' A leading XML declaration is cut up to its first ">", so "<?xml
                         ' version="1.0"?><gpx>…" is stored as "<gpx>…".
-                        If (Contenido.StartsWith("<?xml")) Then
-                            Contenido = Contenido.Remove(0, Contenido.IndexOf(">") + 1)
+                        If (strRecorrido.StartsWith("<?xml")) Then
+                            strRecorrido = strRecorrido.Remove(0, strRecorrido.IndexOf(">") + 1)
                         End If
 
-                        .OB_RECORRIDO = Contenido
+                        .OB_RECORRIDO = strRecorrido
                     Else
                         ' Si el content es nulo , es que se ha eliminado la imagen
                         If hdXML.Content Is Nothing Then

@@ -53,22 +53,22 @@ Public Class VerCompeticionUI
     Private Sub btnVolver_Click(sender As Object, e As RoutedEventArgs) Handles btnVolver.Click
         ' This cast assumes the main window is Main. This handler has no Try, so a failed cast
         ' propagates.
-        Dim app = CType(Application.Current.MainWindow, Main)
-        Dim contenido = app.contenido
+        Dim vMain = CType(Application.Current.MainWindow, Main)
+        Dim contenido = vMain.contenido
         If contenido.NavigationService.CanGoBack Then
             contenido.NavigationService.GoBack()
         Else
             'limpio el frame
             contenido.Content = Nothing
             'muestro el logo
-            app.logo.Visibility = Windows.Visibility.Visible
+            vMain.logo.Visibility = Windows.Visibility.Visible
         End If
     End Sub
 
     Private Sub btnModificar_Click(sender As Object, e As RoutedEventArgs) Handles btnModificar.Click
         Try
-            Dim app = CType(Application.Current.MainWindow, Main)
-            Dim contenido = app.contenido
+            Dim vMain = CType(Application.Current.MainWindow, Main)
+            Dim contenido = vMain.contenido
             Dim modificar As New ModificarCompeticionUI(_iD_COMPETICION)
             contenido.Navigate(modificar)
         Catch ex As Exception
@@ -78,10 +78,10 @@ Public Class VerCompeticionUI
 
     Private Sub btnPatrocinador_Click(sender As Object, e As RoutedEventArgs) Handles btnPatrocinador.Click
         Try
-            Dim app = CType(Application.Current.MainWindow, Main)
-            Dim contenido = app.contenido
-            Dim registrar As New ConsultarCompPatroUI(_iD_COMPETICION)
-            contenido.Navigate(registrar)
+            Dim vMain = CType(Application.Current.MainWindow, Main)
+            Dim contenido = vMain.contenido
+            Dim consultarPatro As New ConsultarCompPatroUI(_iD_COMPETICION)
+            contenido.Navigate(consultarPatro)
         Catch ex As Exception
             UTIL.Log.LogError(ex)
         End Try

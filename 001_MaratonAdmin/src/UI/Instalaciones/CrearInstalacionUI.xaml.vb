@@ -117,7 +117,7 @@ Partial Public Class CrearInstalacionUI
     Private Sub btnInstalacion_Click(sender As Object, e As RoutedEventArgs) Handles btnInstalacion.Click
         Try
             Dim diaOpenFile As New Microsoft.Win32.OpenFileDialog
-            Dim logoImagen As New System.Windows.Media.Imaging.BitmapImage
+            Dim bmp As New System.Windows.Media.Imaging.BitmapImage
             With diaOpenFile
                 .Title = Utilidad.TITULO_DIALOG_IMG
                 .Filter = Utilidad.EXTENSIONES_IMG
@@ -128,11 +128,11 @@ Partial Public Class CrearInstalacionUI
                     If (archivo.Length > 4194304) Then
                         Mensaje.MensajeWarn("msg_imagen_tamanyo")
                     Else
-                        logoImagen.BeginInit()
-                        logoImagen.UriSource = New Uri(.FileName)
-                        logoImagen.EndInit()
+                        bmp.BeginInit()
+                        bmp.UriSource = New Uri(.FileName)
+                        bmp.EndInit()
                         imgInstalacion.Stretch = Media.Stretch.Fill
-                        imgInstalacion.Source = logoImagen
+                        imgInstalacion.Source = bmp
                         txtInstalacion.Text = .FileName
                     End If
                 End If

@@ -48,11 +48,11 @@ Namespace UI.Patrocinadores
                 ' The cast requires every list item to be a PATROCINADOR; any other type throws
                 ' and the error is logged.
                 Dim item As PATROCINADOR = CType(gdDatos.SelectedItem, PATROCINADOR)
-                Dim idPpatr As Integer = item.ID_PATROCINADOR
+                Dim idPatrocinador As Integer = item.ID_PATROCINADOR
 
                 ' This requires the main window to be of type Main and to expose the contenido
                 ' frame; otherwise the cast fails and the error is logged.
-                CType(Application.Current.MainWindow, Main).contenido.Navigate(New ModificarPatrocinadorUI(idPpatr))
+                CType(Application.Current.MainWindow, Main).contenido.Navigate(New ModificarPatrocinadorUI(idPatrocinador))
             Catch ex As Exception
                 Log.LogError(ex)
             End Try
@@ -66,9 +66,9 @@ Namespace UI.Patrocinadores
                 End If
 
                 Dim item As PATROCINADOR = CType(gdDatos.SelectedItem, PATROCINADOR)
-                Dim idPpatr As Integer = item.ID_PATROCINADOR
+                Dim idPatrocinador As Integer = item.ID_PATROCINADOR
 
-                CType(Application.Current.MainWindow, Main).contenido.Navigate(New VerPatrocinadorUI(idPpatr))
+                CType(Application.Current.MainWindow, Main).contenido.Navigate(New VerPatrocinadorUI(idPatrocinador))
             Catch ex As Exception
                 Log.LogError(ex)
             End Try
@@ -86,9 +86,9 @@ Namespace UI.Patrocinadores
                 End If
 
                 Dim item As PATROCINADOR = CType(gdDatos.SelectedItem, PATROCINADOR)
-                Dim idPpatr As Integer = item.ID_PATROCINADOR
+                Dim idPatrocinador As Integer = item.ID_PATROCINADOR
 
-                CType(Application.Current.MainWindow, Main).contenido.Navigate(New VerPatrocinadorUI(idPpatr))
+                CType(Application.Current.MainWindow, Main).contenido.Navigate(New VerPatrocinadorUI(idPatrocinador))
             Catch ex As Exception
                 Log.LogError(ex)
             End Try

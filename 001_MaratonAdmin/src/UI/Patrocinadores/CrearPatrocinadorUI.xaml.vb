@@ -11,7 +11,7 @@ Namespace UI.Patrocinadores
 
         Dim _iD_PATROCINADOR As Integer
 
-#Region "Proiedades"
+#Region "Propiedades"
         Public ReadOnly Property Nombre As String
             Get
                 ' Reading this property validates the field, so a blank name stops the save before

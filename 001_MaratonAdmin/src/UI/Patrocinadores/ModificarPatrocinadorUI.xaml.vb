@@ -11,7 +11,7 @@ Imports Microsoft.Win32
 Namespace UI.Patrocinadores
     Partial Public Class ModificarPatrocinadorUI
 
-#Region "PROPIEDADES"
+#Region "PRIVADOS"
 
         Dim _iD_PATROCINADOR As Integer
 
@@ -32,7 +32,7 @@ Namespace UI.Patrocinadores
 
 #End Region
 
-#Region "PRIVADOS"
+#Region "PROPIEDADES"
 
         Public Property Nombre As String
             Get
@@ -133,7 +133,7 @@ Namespace UI.Patrocinadores
 
 #End Region
 
-#Region "EVENTOS SALA"
+#Region "EVENTOS"
 
         Private Sub btnGuardar_Click(sender As Object, e As System.Windows.RoutedEventArgs) Handles btnGuardar.Click
             Try

@@ -70,14 +70,14 @@ Namespace UI.Premios
         End Sub
 
         Private Sub btnVolver_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles btnVolver.Click
-            Dim parent As System.Windows.Controls.Frame = CType(Application.Current.MainWindow, Main).contenido
+            Dim frame As System.Windows.Controls.Frame = CType(Application.Current.MainWindow, Main).contenido
 
             ' With no page history, the frame is cleared and the main window's logo is shown
             ' again.
-            If (parent.NavigationService.CanGoBack) Then
-                parent.NavigationService.GoBack()
+            If (frame.NavigationService.CanGoBack) Then
+                frame.NavigationService.GoBack()
             Else
-                parent.Content = Nothing
+                frame.Content = Nothing
                 CType(Application.Current.MainWindow, Main).logo.Visibility = Windows.Visibility.Visible
             End If
         End Sub

@@ -16,25 +16,25 @@ Partial Public Class ConsultarUsuariosUI
     Private Sub BindGrid()
         ' Any error is rethrown here, and the calling event handler logs it.
         Try
-            Dim CONTROLADOR As New ControladorUsuario
+            Dim ctrlUsuario As New ControladorUsuario
 
             ' With no centre selected, SelectedValue is Nothing and CInt turns it into 0, which is
             ' passed as the centre filter.
-            Dim LIST = CONTROLADOR.LoadByFilter(CInt(cbCentro.SelectedValue), txtNombre.Text, txtApellido1.Text, txtApellido2.Text)
-            For i = 0 To LIST.Count - 1
-                Dim usuario As String
+            Dim listUsuarios = ctrlUsuario.LoadByFilter(CInt(cbCentro.SelectedValue), txtNombre.Text, txtApellido1.Text, txtApellido2.Text)
+            For i = 0 To listUsuarios.Count - 1
+                Dim tipoUsuario As String
                 ' A user with no centre is labelled a plain user. Any centre makes the row staff.
-                If LIST(i).CENTROReference.Value Is Nothing Then
-                    usuario = Mensaje.MensajeResource("label_usuario")
+                If listUsuarios(i).CENTROReference.Value Is Nothing Then
+                    tipoUsuario = Mensaje.MensajeResource("label_usuario")
                 Else
-                    usuario = Mensaje.MensajeResource("label_personal")
+                    tipoUsuario = Mensaje.MensajeResource("label_personal")
                 End If
                 ' DS_LOGIN is overwritten with the user or staff label so the grid can show it.
                 ' After this, the listed objects no longer hold the login in that field.
-                LIST(i).DS_LOGIN = usuario
+                listUsuarios(i).DS_LOGIN = tipoUsuario
             Next
 
-            gdDatos.ItemsSource = LIST
+            gdDatos.ItemsSource = listUsuarios
 
         Catch ex As Exception
             Throw ex
@@ -50,8 +50,8 @@ Partial Public Class ConsultarUsuariosUI
     Private Sub ConsultarUsuariosUI_Loaded(sender As Object, e As EventArgs) Handles Me.Loaded
         Try
 
-            Dim CONTROLADOR_CENTRO As New ControladorCentro()
-            CONTROLADOR_CENTRO.CargarCBCentros(cbCentro, False)
+            Dim ctrlCentro As New ControladorCentro()
+            ctrlCentro.CargarCBCentros(cbCentro, False)
 
             ' The grid is filled after the centres are loaded, so the first query sees the combo's
             ' initial selection.

@@ -330,14 +330,14 @@ Namespace UI.Usuarios
         End Sub
 
         Private Sub btnVolver_Click(sender As Object, e As RoutedEventArgs) Handles btnVolver.Click
-            Dim _mw As Frame = CType(Application.Current.MainWindow, Main).contenido
+            Dim frame As Frame = CType(Application.Current.MainWindow, Main).contenido
 
-            If _mw.NavigationService.CanGoBack Then
-                _mw.NavigationService.GoBack()
+            If frame.NavigationService.CanGoBack Then
+                frame.NavigationService.GoBack()
             Else
                 ' With no page to go back to, the frame is cleared and the main logo is shown
                 ' again.
-                _mw.Content = Nothing
+                frame.Content = Nothing
                 CType(Application.Current.MainWindow, Main).logo.Visibility = Visibility.Visible
             End If
         End Sub
